@@ -411,7 +411,7 @@ Partial Class MainAutoRun
         'Audioport
         '
         Me.Audioport.HeaderText = "Audio poort"
-        Me.Audioport.Name = "Audioport"
+        Me.Audioport.Name = "AudioPort"
         Me.Audioport.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Audioport.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Audioport.Visible = False

@@ -176,12 +176,12 @@ Public Class MainAutoRun
 
             ' XOR the CharToUse with the name to again prevent the ability to
             ' generate keys for other people through trial and error
-            ChrUName = Chr$(Asc(ChrUName) Xor ChrToUse)
+            ChrUName = Chr(Asc(ChrUName) Xor ChrToUse)
             ' See if we can go through another XOR to be really secure
             ChrToUse = ((Asc(ChrAKey) * i * Len(UserName)) + 1) Mod Len(ValidCharacters) + 1
             ' The second XOR uses the untrimmed UserName length, so leading or trailing spaces
             ' change the key even though the name itself is trimmed.
-            ChrUName = Chr$(Asc(ChrUName) Xor ChrToUse)
+            ChrUName = Chr(Asc(ChrUName) Xor ChrToUse)
             ' change the old asc version into text so we can use it as a key
             G = (Asc(ChrUName) Xor Asc(ChrAKey)) Mod Len(ValidCharacters) + 1
             ' add the text to the string of valid keys
@@ -663,8 +663,8 @@ Public Class MainAutoRun
                 ' For example, a next start of 6 gives 1, the last byte of "AA".
                 Index(y) = Boundaries(y + 1) - (Separator.Length + 1)
             Next
-            ' The final section runs to the last byte of the file.
-            Index(Index.Length - 1) = (BackupData.Length - 1)
+            ' The final section runs to the separator that Backup writes after it.
+            Index(Index.Length - 1) = (BackupData.Length - 1) - Separator.Length
             ' New Byte(n) holds n + 1 bytes. An empty section gives Index = start - 1, so New
             ' Byte(-1), a zero-length array that keeps the file from being written below.
             ABData2Data = New Byte(Index(0) - Boundaries(0)) {}

@@ -119,6 +119,23 @@ Partial Public Class Config
         GetNTPTime()
     End Sub
 
+    ''' <summary>
+    ''' SerialTimer and SerialTimer2 set their counters every 10 ms on the UI thread. When neither
+    ''' has ticked for two minutes that thread hangs: log it and end, as SecondTimer does on a
+    ''' hardware change, so that the service starts the program again.
+    ''' </summary>
+    Private Sub WatchdogBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles WatchdogBackgroundWorker.DoWork
+        Do Until WatchdogBackgroundWorker.CancellationPending
+            WatchdogCounter2 = 0
+            Variables.WatchdogCounter3 = 0
+            Threading.Thread.Sleep(120000)
+            If WatchdogCounter2 = 0 And Variables.WatchdogCounter3 = 0 Then
+                My.Computer.FileSystem.WriteAllText(Variables.DataDir & "Log.txt", Format(Now, "dd-MM-yy  HH:mm:ss") & "      Watchdog: programma reageert niet" & vbCrLf, True)
+                End
+            End If
+        Loop
+    End Sub
+
     Private Sub LestijdenBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles LestijdenBackgroundWorker.DoWork
         Dim Vol As Integer
         Dim NowTime As Date

@@ -26,7 +26,7 @@ Partial Public Class Config
                 If LCase(Microsoft.VisualBasic.Right(fil, 4)) = ".wav" Then
                     ConvertWavToMP3(fil)
                     'rename
-                    inpar = InStrRev(fil, "\")
+                    inpar = InStrRev(fil, Path.DirectorySeparatorChar)
                     fn = Mid(fil, inpar + 1)
                     ' RenameFile takes a bare name and keeps the folder, so "bell.wav" becomes
                     ' "bell.wavorg". Its last four characters are then "vorg", which stops the
@@ -44,6 +44,7 @@ Partial Public Class Config
 
         PlayMP3.InitializeBackgroundWorker()
         PlayMP3_2.InitializeBackgroundWorker_2()
+        AddHandler PlayMP3.DonePlay, AddressOf PlayAudio_DonePlayEvent
         SetupHolydayData()
         FileSystemWatcher1.Path = My.Application.Info.DirectoryPath
 
@@ -513,6 +514,37 @@ RowsFilled:
 
         SendBusy(False, "", "")
         ClientCall = -1
+    End Sub
+
+    Private Sub DataServerStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataServerStart.Click
+        ' Listens on all addresses of this PC at the data port; runs at once, since Config_Load
+        ' sets the receive buffer right after it. Faults go to lblStatus (no desktop as a service).
+        If Server1.Active Then Exit Sub
+        Try
+            Server1.Listen(New System.Net.IPEndPoint(System.Net.IPAddress.Any, Val(DataServerPort.Text)))
+            DataServerStart.Enabled = False
+            DataServerAbort.Enabled = True
+            lblStatus.Text = Format(Now, "dd-MM-yy  HH:mm:ss") & vbTab & "Dataserver gestart, poort " & DataServerPort.Text & vbCrLf & lblStatus.Text
+        Catch ex As Exception
+            lblStatus.Text = Format(Now, "dd-MM-yy  HH:mm:ss") & vbTab & "Dataserver niet gestart: " & ex.Message & vbCrLf & lblStatus.Text
+        End Try
+    End Sub
+
+    Private Sub DataServerAbort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataServerAbort.Click
+        Server1.Close()
+        DataServerStart.Enabled = True
+        DataServerAbort.Enabled = False
+        lblStatus.Text = Format(Now, "dd-MM-yy  HH:mm:ss") & vbTab & "Dataserver gestopt" & vbCrLf & lblStatus.Text
+    End Sub
+
+    Private Sub Server1_Error(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs) Handles Server1.Error
+        lblStatus.Text = Format(Now, "dd-MM-yy  HH:mm:ss") & vbTab & e.GetException.Message & vbCrLf & lblStatus.Text
+    End Sub
+
+    Private Sub Server1_Receive(ByVal sender As Object, ByVal e As Dart.Sockets.ReceiveEventArgs) Handles Server1.Receive
+        ' One connection carries one message: from a client "Cmd" & Chr(255) & ..., from a
+        ' network card "<dataport><1 char>" & Chr(254) & Chr(254) & "I...O".
+        NetwStringQueue.Enqueue(e.RemoteEndPoint.Address.ToString & Chr(255) & Chr(255) & Chr(255) & System.Text.Encoding.Default.GetString(e.Data))
     End Sub
 
 

@@ -331,6 +331,32 @@ Partial Public Class Config
         If e.KeyChar = "^" Then e.Handled = True
     End Sub
     ' ----------------------------------------------------------------------------
+    Private Sub LokalenGrid_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles LokalenGrid.CellMouseUp
+        ' A right click does not move the current cell; Selecteer/Deselecteer Kolom act on its column.
+        If e.Button = MouseButtons.Right And e.RowIndex >= 0 Then LokalenGrid.CurrentCell = LokalenGrid(e.ColumnIndex, e.RowIndex)
+        If TypeOf sender.columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then LokalenGrid.EndEdit()
+    End Sub
+    ' The only text cells users edit here are the descriptions (DescriptionCol, GrpDescr).
+    Private Sub LokalenGrid_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles LokalenGrid.EditingControlShowing, GrpDescrpGrid.EditingControlShowing
+        Dim Tb2 As TextBox = CType(e.Control, TextBox)
+
+        RemoveHandler Tb2.KeyPress, AddressOf TextBox_KeyPress3
+        AddHandler Tb2.KeyPress, AddressOf TextBox_KeyPress3
+    End Sub
+    Private Sub SelecteerKolomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelecteerKolomToolStripMenuItem.Click, DeselecteerKolomToolStripMenuItem.Click
+        Dim Kolom As Integer = LokalenGrid.CurrentCell.ColumnIndex
+
+        ' Hidden rows are modules that are not present (ShowABRows).
+        If TypeOf LokalenGrid.Columns(Kolom) Is DataGridViewCheckBoxColumn Then
+            For Each Rij As DataGridViewRow In LokalenGrid.Rows
+                If Rij.Visible Then Rij.Cells(Kolom).Value = (sender Is SelecteerKolomToolStripMenuItem)
+            Next
+        End If
+    End Sub
+    Private Sub GrpDescrpGrid_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GrpDescrpGrid.CellValueChanged
+        If StartupFlag Then Exit Sub
+    End Sub
+    ' ----------------------------------------------------------------------------
     ' ----------------------------------------------------------------------------
     ' ----------------------------------------------------------------------------
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -344,6 +370,15 @@ Partial Public Class Config
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         TextBox2.Text = ""
+    End Sub
+
+    Private Sub ClrDataText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClrDataText.Click
+        DataRecieveTxt.Text = ""
+    End Sub
+
+    Private Sub DataServerPort_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles DataServerPort.KeyPress
+        ' A port is digits only; Backspace still deletes.
+        If Not Char.IsDigit(e.KeyChar) And e.KeyChar <> Chr(8) Then e.Handled = True
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -434,16 +469,16 @@ Partial Public Class Config
     ' ----------------------------------------------------------------------------
     Private Sub Int2InputsGrid_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Int2InputsGrid.CellValueChanged
         If StartupFlag Then Exit Sub
-        If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int1ContactType" Then SendGetInputs2()
+        If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int2ContactType" Then SendGetInputs2()
         If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int2InputActive" Then
 
             If Int2InputsGrid.Item("Int2InputActive", e.RowIndex).Value = False Then
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Muziek" Then SetMuziek(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Ontruiming" Then SetOntruiming(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Stil alarm" Then SetStilAlarm(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 1" Then SetBHV(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 2" Then SetBHV(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 3" Then SetBHV(False, e.RowIndex + 1)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Muziek" Then SetMuziek(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Ontruiming" Then SetOntruiming(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Stil alarm" Then SetStilAlarm(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 1" Then SetBHV(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 2" Then SetBHV(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 3" Then SetBHV(False, e.RowIndex + 9)
 
             End If
         End If

@@ -76,6 +76,10 @@ Partial Public Class Config
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
 
     End Sub
+    Private Sub DataRecieveTxt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataRecieveTxt.TextChanged
+        ' New lines go on top, so the oldest are cut from the end once the log passes MaxLength.
+        If DataRecieveTxt.TextLength > DataRecieveTxt.MaxLength Then DataRecieveTxt.Text = Microsoft.VisualBasic.Left(DataRecieveTxt.Text, DataRecieveTxt.MaxLength \ 2)
+    End Sub
     ''' <summary>
     ''' A reply frame is "I", then hex byte pairs, then a two-digit XOR checksum and "O". For
     ''' "I0500030C00070DO": 05 Xor 00 Xor 03 Xor 0C Xor 00 Xor 07 = 0D, matching the "0DO" at the

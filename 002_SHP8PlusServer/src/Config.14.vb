@@ -414,44 +414,7 @@ Partial Public Class Config
                 End If
 
                 If ClientTCPString(0) = "ManLT" Then
-                    LTInput = 0
-                    Dim LTMan As Integer = Val(Strings.Right(ClientTCPString(3), 1))
-                    Dim Exit1 As Boolean = False
-                    If LTMan = 1 Then
-                        LTPlayList(1) = SoundsGrid.Item("SoundsCombo", 0).Value
-                        Exit1 = True
-                    End If
-                    If LTMan = 2 Then
-                        LTPlayList(2) = SoundsGrid.Item("SoundsCombo", 1).Value
-                        Exit1 = True
-                    End If
-                    If LTMan = 3 Then
-                        LTPlayList(3) = SoundsGrid.Item("SoundsCombo", 2).Value
-                        Exit1 = True
-                    End If
-                    If LTMan = 4 Then
-                        LTPlayList(4) = SoundsGrid.Item("SoundsCombo", 3).Value
-                        Exit1 = True
-                    End If
-                    If LTMan = 5 Then
-                        LTPlayList(5) = SoundsGrid.Item("SoundsCombo", 4).Value
-                        Exit1 = True
-                    End If
-                    If LTMan = 6 Then
-                        LTPlayList(6) = SoundsGrid.Item("SoundsCombo", 5).Value
-                        Exit1 = True
-                    End If
-                    If LTMan = 7 Then
-                        LTPlayList(7) = SoundsGrid.Item("SoundsCombo", 6).Value
-                        Exit1 = True
-                    End If
-                    If LTMan = 8 Then
-                        LTPlayList(8) = SoundsGrid.Item("SoundsCombo", 7).Value
-                        Exit1 = True
-                    End If
-                    LTPlayList(LTMan) += Chr(255) + SetRelaysLTRS232_1(LTMan) + Chr(255) + Chr(255) + SetRelaysLTRS232_2(LTMan)
-                    ManualLT = True
-                    If LestijdenBackgroundWorker.IsBusy = False And Exit1 = True Then LestijdenBackgroundWorker.RunWorkerAsync()
+                    SetInpLT(0, ClientTCPString(3))
                     If NetwStringQueue.Count > 0 Then Continue Do
                 End If
 

@@ -15,7 +15,7 @@ Partial Public Class Config
     End Sub
 End Class
 Module ExtendedMethods
-    Public Sub DoubleBuffered(ByVal dgv As DataGridView, ByVal [setting] As Boolean)
+    <System.Runtime.CompilerServices.Extension()> Public Sub DoubleBuffered(ByVal dgv As DataGridView, ByVal [setting] As Boolean)
         Dim dgvType As Type = dgv.[GetType]()
         ' DoubleBuffered is not public on DataGridView, so reflection with NonPublic binding is
         ' needed to set it.

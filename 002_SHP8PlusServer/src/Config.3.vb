@@ -36,6 +36,26 @@ Partial Public Class Config
         End If
     End Function
 
+    ''' <summary>
+    ''' Leaves MyIPCombo with this PC's IPv4 addresses once each (the start loop adds the DNS
+    ''' addresses again on every retry) and 127.0.0.1, so a loopback SERVERDATA can be selected.
+    ''' </summary>
+    Private Sub FillAddressCombo()
+        Dim Addresses As New List(Of String)
+        For Each Address As String In MyIPCombo.Items
+            If Not Addresses.Contains(Address) Then Addresses.Add(Address)
+        Next
+        For Each Nic As NetworkInformation.NetworkInterface In NetworkInformation.NetworkInterface.GetAllNetworkInterfaces()
+            For Each Unicast As NetworkInformation.UnicastIPAddressInformation In Nic.GetIPProperties().UnicastAddresses
+                If IsIpValid(Unicast.Address.ToString) And Not Addresses.Contains(Unicast.Address.ToString) Then Addresses.Add(Unicast.Address.ToString)
+            Next
+        Next
+        If Not Addresses.Contains("127.0.0.1") Then Addresses.Add("127.0.0.1")
+        MyIPCombo.Items.Clear()
+        MyIPCombo.Items.AddRange(Addresses.ToArray())
+        MyIPCombo.SelectedIndex = 0
+    End Sub
+
     Function IsPortValid(ByVal Port As Integer)
         If Not (IsNumeric(Trim(Str(Port)))) Then
             Return False
@@ -122,6 +142,11 @@ Partial Public Class Config
         End If
 
     End Sub
+    Function SendTCPInt(ByVal IP As String, ByVal Port As Integer, ByVal Data As String) As Boolean
+        ' The whole command text goes to the card in one connection; its answers come back
+        ' through Server1.
+        Return SendTCP(Tcp1, IP, Port, Data)
+    End Function
     Function EncryptString128Bit(ByVal vstrTextToBeEncrypted As String, ByVal vstrEncryptionKey As String) As String
         Dim bytValue() As Byte
         Dim bytKey() As Byte

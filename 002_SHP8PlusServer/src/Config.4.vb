@@ -62,7 +62,7 @@ Partial Public Class Config
             ' Both relay strings are joined with "TALNODEX" and split again, so index 0 always
             ' goes to interface 1 and index 1 to interface 2. Neither part may contain the
             ' separator itself, or the pieces would shift. An empty part sends nothing.
-            Dim SetOn As String = SetRelaysInputRS232_1(Input, True) + "TALNODEX" + SetRelaysInputRS232_2(Input, True)
+            Dim SetOn As String = SetRelaysInputRS232_1(If(FromPC = 1, Input, Input + 8), True) + "TALNODEX" + SetRelaysInputRS232_2(If(FromPC = 1, Input, Input + 8), True)
             Dim SetSplits() As String = Split(SetOn, "TALNODEX")
             If Not SetSplits(0) = "" Then
                 SendToInt1(SetSplits(0))
@@ -431,6 +431,67 @@ Partial Public Class Config
             End If
         Catch ex As Exception
         End Try
+    End Sub
+#End Region
+
+#Region "Omroep"
+    ''' <summary>
+    ''' An Omroep or Calamiteiten omroep input holds the rooms ticked in its column for the next
+    ''' microphone call (SetRelaysInputOmroepRS232_1/2); releasing the input frees them.
+    ''' </summary>
+    Public Sub SetOmroep(ByVal Status As Boolean, ByVal Input As Integer)
+        For i As Integer = 0 To LokalenGrid.RowCount - 1
+            If LokalenGrid("Input" & Input.ToString, i).Value = True Then InpOmroepCheck(i) = Status
+        Next
+    End Sub
+#End Region
+
+#Region "Lestijd"
+    ''' <summary>
+    ''' Starts bell group n by hand: input 1 to 16 with function "Lestijd n", or a client's ManLT
+    ''' (Input 0) whose text ends in n.
+    ''' </summary>
+    Public Sub SetInpLT(ByVal Input As Integer, Optional ByVal Lestijd As String = "")
+        If Input > 8 Then Lestijd = Int2InputsGrid.Item("Int2InputFunction", Input - 9).Value
+        If Input > 0 And Input < 9 Then Lestijd = Int1InputsGrid.Item("Int1InputFunction", Input - 1).Value
+        LTInput = Input
+        Dim LTMan As Integer = Val(Strings.Right(Lestijd, 1))
+        Dim Exit1 As Boolean = False
+        If LTMan = 1 Then
+            LTPlayList(1) = SoundsGrid.Item("SoundsCombo", 0).Value
+            Exit1 = True
+        End If
+        If LTMan = 2 Then
+            LTPlayList(2) = SoundsGrid.Item("SoundsCombo", 1).Value
+            Exit1 = True
+        End If
+        If LTMan = 3 Then
+            LTPlayList(3) = SoundsGrid.Item("SoundsCombo", 2).Value
+            Exit1 = True
+        End If
+        If LTMan = 4 Then
+            LTPlayList(4) = SoundsGrid.Item("SoundsCombo", 3).Value
+            Exit1 = True
+        End If
+        If LTMan = 5 Then
+            LTPlayList(5) = SoundsGrid.Item("SoundsCombo", 4).Value
+            Exit1 = True
+        End If
+        If LTMan = 6 Then
+            LTPlayList(6) = SoundsGrid.Item("SoundsCombo", 5).Value
+            Exit1 = True
+        End If
+        If LTMan = 7 Then
+            LTPlayList(7) = SoundsGrid.Item("SoundsCombo", 6).Value
+            Exit1 = True
+        End If
+        If LTMan = 8 Then
+            LTPlayList(8) = SoundsGrid.Item("SoundsCombo", 7).Value
+            Exit1 = True
+        End If
+        LTPlayList(LTMan) += Chr(255) + SetRelaysLTRS232_1(LTMan) + Chr(255) + Chr(255) + SetRelaysLTRS232_2(LTMan)
+        ManualLT = True
+        If LestijdenBackgroundWorker.IsBusy = False And Exit1 = True Then LestijdenBackgroundWorker.RunWorkerAsync()
     End Sub
 #End Region
 

@@ -415,4 +415,113 @@ Partial Class Config
 
     End Sub
 
+    Public Sub LoadClients()
+        LoadGridFile("Clients.Dat", True, ClientGrid)
+    End Sub
+
+    Public Sub LoadABGrid()
+        LoadGridFile("ABData2.Dat", False, LokalenGrid)
+    End Sub
+
+    Public Sub LoadGroups()
+        LoadGridFile("GrpData.Dat", True, GrpDescrpGrid)
+    End Sub
+
+    Public Sub LoadUsers()
+        LoadGridFile("Users.Dat", True, UserGrid)
+    End Sub
+
+    ''' <summary>
+    ''' Loads both input grids and builds the NO/NC masks from their contact types: position n is "1"
+    ''' when input n is NC (inverted), position 9 has no row and stays "0".
+    ''' </summary>
+    Public Sub LoadInputs()
+        ' As in LoadConfig, StartupFlag keeps the grids' CellValueChanged handlers from switching
+        ' functions off while the rows are filled.
+        Dim StartupFlagOld As Boolean = StartupFlag
+        StartupFlag = True
+        LoadGridFile("Inputs.Dat", True, Int1InputsGrid, Int2InputsGrid)
+        InputsInt1_NO_NC_Mask = ""
+        InputsInt2_NO_NC_Mask = ""
+        For a As Integer = 0 To 7
+            InputsInt1_NO_NC_Mask &= If(Int1InputsGrid("Int1ContactType", a).Value = "NC", "1", "0")
+            InputsInt2_NO_NC_Mask &= If(Int2InputsGrid("Int2ContactType", a).Value = "NC", "1", "0")
+        Next
+        InputsInt1_NO_NC_Mask &= "0"
+        InputsInt2_NO_NC_Mask &= "0"
+        StartupFlag = StartupFlagOld
+        ' A reload asks the cards for their inputs again, as a contact type change in the grid does.
+        If Not StartupFlag Then SendGetInputs1() : SendGetInputs2()
+    End Sub
+
+    ''' <summary>
+    ''' Reads a file of Write fields: for each grid its row count, then every cell row by row in
+    ''' column order (the layout of StApp's SaveClients and of SaveABGrid). Check box columns hold
+    ''' Booleans, image columns have no field. With KeepRows the grid keeps its row count and the
+    ''' count in the file is only skipped, as in StApp's LoadClients.
+    ''' </summary>
+    Private Sub LoadGridFile(ByVal FileName As String, ByVal KeepRows As Boolean, ByVal ParamArray Grids() As DataGridView)
+        Dim Temp As String = ""
+        Dim configFile As Integer = FreeFile()
+
+        If My.Computer.FileSystem.FileExists(DataDir & FileName) Then
+
+            FileOpen(configFile, DataDir & FileName, OpenMode.Input, OpenAccess.Default, OpenShare.Shared)
+
+            Try
+
+                For Each Grid As DataGridView In Grids
+                    Input(configFile, Temp)
+                    If Not KeepRows Then Grid.RowCount = Val(Temp)
+                    For a As Integer = 0 To Grid.RowCount - 1
+                        For c As Integer = 0 To Grid.ColumnCount - 1
+                            If TypeOf Grid.Columns(c) Is DataGridViewImageColumn Then Continue For
+                            Input(configFile, Temp)
+                            Temp = Replace(Temp, Chr(129), """")
+                            If TypeOf Grid.Columns(c) Is DataGridViewCheckBoxColumn Then
+                                Grid(c, a).Value = Not (InStr(UCase(Temp), "FALSE") > 0 Or Temp = "")
+                            ElseIf TypeOf Grid.Columns(c) IsNot DataGridViewComboBoxColumn OrElse CType(Grid.Columns(c), DataGridViewComboBoxColumn).Items.Contains(Temp) Then
+                                ' A combo box cell only shows a value of its column's Items, so an
+                                ' unknown one leaves the cell as it was.
+                                Grid(c, a).Value = Temp
+                            End If
+                        Next
+                    Next
+                Next
+                FileClose(configFile)
+
+            Catch ex As Exception
+                FileClose(configFile)
+            End Try
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes LokalenGrid to ABData2.Dat in the layout LoadABGrid reads. Both callers pass False;
+    ''' the files show no other use of the flag.
+    ''' </summary>
+    Public Sub SaveABGrid(ByVal Unused As Boolean)
+        Dim FileNum As Integer = FreeFile()
+        Dim Celldata As String
+        Try
+            FileOpen(FileNum, DataDir & "ABData2.Dat", OpenMode.Output)
+            Write(FileNum, LokalenGrid.RowCount)
+            For i As Integer = 0 To LokalenGrid.RowCount - 1
+                For j As Integer = 0 To LokalenGrid.ColumnCount - 1
+                    If TypeOf LokalenGrid.Columns(j) Is DataGridViewCheckBoxColumn Then
+                        Write(FileNum, CBool(LokalenGrid(j, i).Value))
+                    Else
+                        'Replace " by an other character because in case of a string " is not saved to disk
+                        Celldata = Replace(LokalenGrid(j, i).Value & "", """", Chr(129))
+                        Write(FileNum, Celldata & "")
+                    End If
+                Next
+            Next
+        Catch ex As Exception
+        End Try
+        FileClose(FileNum)
+    End Sub
+
 End Class

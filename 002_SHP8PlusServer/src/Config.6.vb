@@ -504,6 +504,28 @@ OpnieuwEvent:
     End Sub
 
     ''' <summary>
+    ''' Sends the status request "I0400010D00" with its BCC to interface 1.
+    ''' </summary>
+    Public Sub SendSatReq1()
+        If DemoMode Then Exit Sub
+        ' The guard of SendGetDCF: SendSatReq2's lets no request out in network mode.
+        If SerialPort1.IsOpen = False And SerieleRadio.Checked = True Then Exit Sub
+        Try
+            Dim BCC1 As Byte = 0
+            ComBuffer = "I0400010D00"
+            For I As Integer = 2 To ComBuffer.Length Step 2
+                BCC1 = BCC1 Xor Val("&H" & Mid(ComBuffer, I, 2))
+            Next I
+            If BCC1 < 16 Then
+                ComBuffer += "0"
+            End If
+            ComBuffer = ComBuffer & Hex(BCC1).ToString & "O"
+            SendToInt1(ComBuffer)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Sends the status request "I0400010D00" with its BCC to interface 2.
     ''' </summary>
     Public Sub SendSatReq2()

@@ -6,6 +6,25 @@ Imports System.IO.Ports
 Partial Public Class Config
     Inherits System.Windows.Forms.Form
 
+    Sub SendReset1()
+        If DemoMode = True Then Exit Sub
+        If SerialPort1.IsOpen = False And SerieleRadio.Checked = True Then Exit Sub
+        Try
+            MusicOn = False
+            SendSetRadio(False)
+            MusicOnBuf1 = ""
+            MusicOnBuf2 = ""
+            Dim deadline As DateTime
+            deadline = Now.AddMilliseconds(1000)
+            Do While deadline > Now
+                Application.DoEvents()
+            Loop
+            SendToInt1("I0200FEFCO")
+            My.Computer.FileSystem.WriteAllText(DataDir & "Log.txt", Format(Now, "dd-MM-yy  HH:mm:ss") & "      Config fout reset int. 1" & vbNewLine, True)
+        Catch ex As Exception
+        End Try
+    End Sub
+
 #Region "Slave 2*"
 
     Sub SendReset2()

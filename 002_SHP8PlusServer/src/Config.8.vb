@@ -3,6 +3,35 @@ Partial Public Class Config
 
     'Globale Variabelen voor lampaandesturing:
 
+    Public Sub SendGetInputs1()
+        Dim i As Integer
+        Dim ChkSum As Byte
+
+        If DemoMode = True Then Exit Sub
+
+        If SerialPort1.IsOpen = False And SerieleRadio.Checked = True Then
+            Exit Sub
+        End If
+
+        Try
+            ChkSum = 0
+            ComBuffer = "I0400010100"
+
+            For i = 2 To ComBuffer.Length Step 2
+                ChkSum = ChkSum Xor Val("&H" & Mid(ComBuffer, i, 2))
+            Next
+
+            If ChkSum < 16 Then ComBuffer &= "0"
+            ComBuffer &= Hex(ChkSum).ToString & "O"
+
+            SendToInt1(ComBuffer)   'Geheugen en I/O uitlezen
+
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
         ''' <summary>
         ''' Sends the fixed input-read request to interface 2, framed as "I", the hex pairs, a
         ''' two-digit XOR checksum and "O".
@@ -103,15 +132,14 @@ Partial Public Class Config
 
 
     ''' <summary>
-    ''' Builds the relay command string for interface 1 from grid rows ticked in column "LT" &amp;
-    ''' grp, so grp must name an existing column. Each address sent adds one tab-terminated entry.
+    ''' Builds the relay command string for interface w from the grid rows ticked in column Kolom
+    ''' (Kolom Nothing: the rows held in InpOmroepCheck), so Kolom must name an existing column.
+    ''' Each address sent adds one tab-terminated entry. The bytes go into RelayBytes1 for both
+    ''' interfaces, so each call overwrites the other interface's result.
     ''' </summary>
-    Function SetRelaysLTRS232_1(grp As Integer)
+    Private Function SetRelaysRS232(ByVal w As Integer, ByVal Kolom As String) As String
         Dim T As Integer
         Dim i As Integer
-        Dim j As Integer
-        Dim grpstring As String
-        Dim Sender As String
         Dim RelayData As String
         Dim Output() As String = Nothing
         ' RelayBits is shared by all builders, so it is cleared first. Otherwise bits from an
@@ -119,22 +147,20 @@ Partial Public Class Config
         Array.Clear(RelayBits, 0, RelayBits.Length) 'Reset alle data
         For i = 0 To LokalenGrid.RowCount - 1
             If LokalenGrid.Rows(i).Visible = True Then
-                If LokalenGrid.Rows(i).Visible = True Then
-                    ' Only visible rows that are active and not blocked count. A row left out here
-                    ' simply leaves its relay bit clear.
-                    If (LokalenGrid("LokActive", i).Value = True And LokalenGrid("BlockCol", i).Value = False) Then   'Alleen actieve ruimtes bewerken en niet blocked
+                ' Only visible rows that are active and not blocked count. A row left out here
+                ' simply leaves its relay bit clear.
+                If (LokalenGrid("LokActive", i).Value = True And LokalenGrid("BlockCol", i).Value = False) Then   'Alleen actieve ruimtes bewerken en niet blocked
 
 
-                        If LokalenGrid("LT" & grp.ToString, i).Value = True Then
-                            ' NrCol must hold at least three "_"-separated numbers. With fewer,
-                            ' indexing Output throws, and nothing here catches it.
-                            Output = Strings.Split(LokalenGrid("NrCol", i).Value(), "_")
-                            ' The first number selects the interface, so rows of interface 2 are
-                            ' ignored here. Below, only second values 0 to 14 and third values 1
-                            ' to 9 are read back.
-                            If Val(Output(0)) = "1" Then
-                                RelayBits(Val(Output(0)), Val(Output(1)), Val(Output(2))) = True
-                            End If
+                    If If(Kolom Is Nothing, InpOmroepCheck(i), LokalenGrid(Kolom, i).Value) = True Then
+                        ' NrCol must hold at least three "_"-separated numbers. With fewer,
+                        ' indexing Output throws, and nothing here catches it.
+                        Output = Strings.Split(LokalenGrid("NrCol", i).Value(), "_")
+                        ' The first number selects the interface, so rows of the other interface
+                        ' are ignored here. Below, only second values 0 to 14 and third values 1
+                        ' to 9 are read back.
+                        If Val(Output(0)) = w Then
+                            RelayBits(w, Val(Output(1)), Val(Output(2))) = True
                         End If
                     End If
                 End If
@@ -146,7 +172,7 @@ Partial Public Class Config
         ' 1 last before BinToDec, so relays 1 and 3 give "101000000" and then "000000101".
         For T = 0 To 14
             For i = 1 To 9
-                If RelayBits(1, T, i) = True Then
+                If RelayBits(w, T, i) = True Then
                     RelayData = RelayData & "1"
                 Else
                     RelayData = RelayData & "0"
@@ -157,34 +183,48 @@ Partial Public Class Config
             RelayData = Nothing
         Next
 
-        Sender = Nothing
+        Return RelaisKaarten(w)
+    End Function
+
+    ''' <summary>
+    ''' Zeroes RelayBytes1 and sends it to the addresses of interface w that pass the checkbox and
+    ''' CardStatus rules. RelayBits keeps its last contents.
+    ''' </summary>
+    Private Function ResetRelaysRS232(ByVal w As Integer) As String 'Reset alle relais van CardStatus
+        Array.Clear(RelayBytes1, 0, 15)
+        Return RelaisKaarten(w)
+    End Function
+
+    ''' <summary>
+    ''' One SetRelais entry per address of interface w, each followed by a tab.
+    ''' </summary>
+    Private Function RelaisKaarten(ByVal w As Integer) As String
+        Dim Sender As String = Nothing
         ' Address 0 always gets RelayBytes1(0), so the result is never empty. Address 1 is
         ' skipped. Addresses 2 to 15 get RelayBytes1(i - 1), so address 15 takes byte 14.
-        For i = 0 To 15
+        For i As Integer = 0 To 15
             If i = 1 Then
             ElseIf i > 1 Then
-                ' For i = 2 this looks for "CheckBoxInt1_01". A CheckBox with each name 01 to 14
-                ' must exist in SlavesInt1GroupBox, or chkbox stays Nothing and the next line
-                ' throws.
-                grpstring = "CheckBoxInt1_" & Format(i - 1, "00")
-                Dim chkbox As CheckBox
-                For Each grp2 As Object In SlavesInt1GroupBox.Controls
-                    If grp2.Name = grpstring Then
-                        chkbox = TryCast(grp2, CheckBox)
-                        If chkbox.Checked = True Then Exit For
-                    End If
-                Next
-
+                ' For i = 2 this is "CheckBoxInt1_01" (or "CheckBoxInt2_01") of that interface's
+                ' extension card group box.
+                Dim chkbox As CheckBox = If(w = 1, SlavesInt1GroupBox, SlavesInt2GroupBox).Controls("CheckBoxInt" & w & "_" & Format(i - 1, "00"))
                 If chkbox.Checked = False Then Continue For
-                ' Character i - 1 of CardStatus1 must be "1" for that address to be sent. A
-                ' shorter CardStatus1 yields "" and the address is skipped.
-                If Mid(CardStatus1, i - 1, 1) = "1" Then Sender = Sender & SetRelaisOn(i, RelayBytes1(i - 1)) & vbTab
-
+                ' Character i - 1 of CardStatus1/2 must be "1" for that address to be sent. A
+                ' shorter CardStatus yields "" and the address is skipped.
+                If Mid(If(w = 1, CardStatus1, CardStatus2), i - 1, 1) = "1" Then Sender = Sender & SetRelais(i, RelayBytes1(i - 1)) & vbTab
             Else
-                Sender = Sender & SetRelaisOn(i, RelayBytes1(i)) & vbTab
+                Sender = Sender & SetRelais(i, RelayBytes1(i)) & vbTab
             End If
         Next
+        Return Sender
+    End Function
 
+    ''' <summary>
+    ''' Relay command string for interface 1 from grid rows ticked in column "LT" &amp; grp, then
+    ''' the PC audio token on the serial transport.
+    ''' </summary>
+    Function SetRelaysLTRS232_1(grp As Integer)
+        Dim Sender As String = SetRelaysRS232(1, "LT" & grp.ToString)
         ' The audio token is appended only on the serial transport.
         If SerieleRadio.Checked = True Then Sender += (AudioIntPC + vbTab)
         Return Sender
@@ -194,102 +234,20 @@ Partial Public Class Config
 
     ''' <summary>
     ''' Sends zero to every address the set builder would send, under the same checkbox and
-    ''' CardStatus1 rules, then adds the all-off audio token. Only RelayBytes1 is zeroed; RelayBits
-    ''' keeps its last contents.
+    ''' CardStatus1 rules, then adds the all-off audio token on the serial transport.
     ''' </summary>
     Function ResetRelaysLTRS232_1() As String 'Reset alle relais van CardStatus
-        Dim Sender As String = Nothing
-        For T = 0 To 14
-            RelayBytes1(T) = 0
-        Next
-        For i = 0 To 15
-            If i = 1 Then
-            ElseIf i > 1 Then
-                Dim grpstring As String
-                grpstring = "CheckBoxInt1_" & Format(i - 1, "00")
-
-                Dim chkbox As CheckBox
-                For Each grp2 As Object In SlavesInt1GroupBox.Controls
-                    If grp2.Name = grpstring Then
-                        chkbox = TryCast(grp2, CheckBox)
-                        If chkbox.Checked = True Then Exit For
-                    End If
-                Next
-
-                If chkbox.Checked = False Then Continue For
-                If Mid(CardStatus1, i - 1, 1) = "1" Then Sender = Sender & SetRelaisOn(i, RelayBytes1(i - 1)) & vbTab
-
-            Else
-                Sender = Sender & SetRelaisOn(i, RelayBytes1(i)) & vbTab
-            End If
-        Next
+        Dim Sender As String = ResetRelaysRS232(1)
         If SerieleRadio.Checked = True Then Sender += (AudioIntAllOff + vbTab)
         Return Sender
     End Function
 
     ''' <summary>
     ''' Works like SetRelaysLTRS232_1, but for interface 2: rows whose NrCol starts with 2, the
-    ''' CheckBoxInt2_ boxes and CardStatus2. The bytes still go into RelayBytes1, so each call
-    ''' overwrites the other interface's result.
+    ''' CheckBoxInt2_ boxes and CardStatus2.
     ''' </summary>
     Function SetRelaysLTRS232_2(grp As Integer)
-        Dim T As Integer
-        Dim i As Integer
-        Dim j As Integer
-        Dim grpstring As String
-        Dim Sender As String
-        Dim RelayData As String
-        Dim Output() As String = Nothing
-        Array.Clear(RelayBits, 0, RelayBits.Length) 'Reset alle data
-        For i = 0 To LokalenGrid.RowCount - 1
-            If LokalenGrid.Rows(i).Visible = True Then
-                If (LokalenGrid("LokActive", i).Value = True And LokalenGrid("BlockCol", i).Value = False) Then   'Alleen actieve ruimtes bewerken en niet blocked
-
-
-                    If LokalenGrid("LT" & grp.ToString, i).Value = True Then
-                        Output = Strings.Split(LokalenGrid("NrCol", i).Value(), "_")
-                        If Val(Output(0)) = "2" Then
-                            RelayBits(Val(Output(0)), Val(Output(1)), Val(Output(2))) = True
-                        End If
-                    End If
-                End If
-            End If
-        Next
-        RelayData = Nothing
-
-        For T = 0 To 14
-            For i = 1 To 9
-                If RelayBits(2, T, i) = True Then
-                    RelayData = RelayData & "1"
-                Else
-                    RelayData = RelayData & "0"
-                End If
-            Next
-            RelayData = StrReverse(RelayData)
-            RelayBytes1(T) = BinToDec(RelayData)
-            RelayData = Nothing
-        Next
-
-        Sender = Nothing
-        For i = 0 To 15
-            If i = 1 Then
-            ElseIf i > 1 Then
-                grpstring = "CheckBoxInt2_" & Format(i - 1, "00")
-                Dim chkbox As CheckBox
-                For Each grp2 As Object In SlavesInt2GroupBox.Controls
-                    If grp2.Name = grpstring Then
-                        chkbox = TryCast(grp2, CheckBox)
-                        If chkbox.Checked = True Then Exit For
-                    End If
-                Next
-
-                If chkbox.Checked = False Then Continue For
-                If Mid(CardStatus2, i - 1, 1) = "1" Then Sender = Sender & SetRelaisOn(i, RelayBytes1(i - 1)) & vbTab
-            Else
-                Sender = Sender & SetRelaisOn(i, RelayBytes1(i)) & vbTab
-            End If
-        Next
-
+        Dim Sender As String = SetRelaysRS232(2, "LT" & grp.ToString)
         If SerieleRadio.Checked = True Then Sender += (AudioIntPC + vbTab)
         Return Sender
 
@@ -301,100 +259,18 @@ Partial Public Class Config
     ''' CardStatus2.
     ''' </summary>
     Function ResetRelaysLTRS232_2() As String 'Reset alle relais van CardStatus
-        Dim Sender As String = Nothing
-        For T = 0 To 14
-            RelayBytes1(T) = 0
-        Next
-        For i = 0 To 15
-            If i = 1 Then
-            ElseIf i > 1 Then
-                Dim grpstring As String
-                grpstring = "CheckBoxInt2_" & Format(i - 1, "00")
-
-                Dim chkbox As CheckBox
-                For Each grp2 As Object In SlavesInt2GroupBox.Controls
-                    If grp2.Name = grpstring Then
-                        chkbox = TryCast(grp2, CheckBox)
-                        If chkbox.Checked = True Then Exit For
-                    End If
-                Next
-
-                If chkbox.Checked = False Then Continue For
-                If Mid(CardStatus2, i - 1, 1) = "1" Then Sender = Sender & SetRelaisOn(i, RelayBytes1(i - 1)) & vbTab
-
-            Else
-                Sender = Sender & SetRelaisOn(i, RelayBytes1(i)) & vbTab
-            End If
-        Next
+        Dim Sender As String = ResetRelaysRS232(2)
         If SerieleRadio.Checked = True Then Sender += (AudioIntAllOff + vbTab)
         Return Sender
     End Function
 
 
     ''' <summary>
-    ''' Works like SetRelaysLTRS232_1, but selects rows by column "Mic" &amp; Input and builds
-    ''' entries with SetRelais instead of SetRelaisOn. No audio token is appended on either
-    ''' transport.
+    ''' Works like SetRelaysLTRS232_1, but selects rows by column "Mic" &amp; Input. No audio token
+    ''' is appended on either transport.
     ''' </summary>
     Function SetRelaysOmroepRS232_MicInt1(ByVal Input As Integer)
-        Dim T As Integer
-        Dim i As Integer
-        Dim j As Integer
-        Dim grpstring As String
-        Dim Sender As String
-        Dim RelayData As String
-        Dim Output() As String = Nothing
-        Array.Clear(RelayBits, 0, RelayBits.Length) 'Reset alle data
-        For i = 0 To LokalenGrid.RowCount - 1
-            If LokalenGrid.Rows(i).Visible = True Then
-                If (LokalenGrid("LokActive", i).Value = True And LokalenGrid("BlockCol", i).Value = False) Then   'Alleen actieve ruimtes bewerken en niet blocked
-
-
-                    If LokalenGrid("Mic" & Input.ToString, i).Value = True Then
-                        Output = Strings.Split(LokalenGrid("NrCol", i).Value(), "_")
-                        If Val(Output(0)) = "1" Then
-                            RelayBits(Val(Output(0)), Val(Output(1)), Val(Output(2))) = True
-                        End If
-                    End If
-                End If
-            End If
-        Next
-        RelayData = Nothing
-
-        For T = 0 To 14
-            For i = 1 To 9
-                If RelayBits(1, T, i) = True Then
-                    RelayData = RelayData & "1"
-                Else
-                    RelayData = RelayData & "0"
-                End If
-            Next
-            RelayData = StrReverse(RelayData)
-            RelayBytes1(T) = BinToDec(RelayData)
-            RelayData = Nothing
-        Next
-
-        Sender = Nothing
-        For i = 0 To 15
-            If i = 1 Then
-            ElseIf i > 1 Then
-                grpstring = "CheckBoxInt1_" & Format(i - 1, "00")
-                Dim chkbox As CheckBox
-                For Each grp2 As Object In SlavesInt1GroupBox.Controls
-                    If grp2.Name = grpstring Then
-                        chkbox = TryCast(grp2, CheckBox)
-                        If chkbox.Checked = True Then Exit For
-                    End If
-                Next
-
-                If chkbox.Checked = False Then Continue For
-                If Mid(CardStatus1, i - 1, 1) = "1" Then Sender = Sender & SetRelais(i,
-                            RelayBytes1(i - 1)) & vbTab
-            Else
-                Sender = Sender & SetRelais(i, RelayBytes1(i)) & vbTab
-            End If
-        Next
-        Return Sender
+        Return SetRelaysRS232(1, "Mic" & Input.ToString)
     End Function
 
     ''' <summary>
@@ -402,33 +278,7 @@ Partial Public Class Config
     ''' the checkbox and CardStatus1 rules.
     ''' </summary>
     Function ResetRelaysOmroepRS232_MicInt1(ByVal Input As Integer) As String 'Reset alle relais van CardStatus
-        Dim Sender As String = Nothing
-        For T = 0 To 14
-            RelayBytes1(T) = 0
-        Next
-        For i = 0 To 15
-            If i = 1 Then
-            ElseIf i > 1 Then
-                Dim grpstring As String
-                grpstring = "CheckBoxInt1_" & Format(i - 1, "00")
-
-                Dim chkbox As CheckBox
-                For Each grp2 As Object In SlavesInt1GroupBox.Controls
-                    If grp2.Name = grpstring Then
-                        chkbox = TryCast(grp2, CheckBox)
-                        If chkbox.Checked = True Then Exit For
-                    End If
-                Next
-
-                If chkbox.Checked = False Then Continue For
-                If Mid(CardStatus1, i - 1, 1) = "1" Then Sender = Sender & SetRelais(i,
-                            RelayBytes1(i - 1)) & vbTab
-
-            Else
-                Sender = Sender & SetRelais(i, RelayBytes1(i)) & vbTab
-            End If
-        Next
-        Return Sender
+        Return ResetRelaysRS232(1)
     End Function
 
 
@@ -437,97 +287,72 @@ Partial Public Class Config
     ''' CardStatus2 of interface 2.
     ''' </summary>
     Function SetRelaysOmroepRS232_MicInt2(ByVal Input As Integer)
-        Dim T As Integer
-        Dim i As Integer
-        Dim j As Integer
-        Dim grpstring As String
-        Dim Sender As String
-        Dim RelayData As String
-        Dim Output() As String = Nothing
-        Array.Clear(RelayBits, 0, RelayBits.Length) 'Reset alle data
-        For i = 0 To LokalenGrid.RowCount - 1
-            If LokalenGrid.Rows(i).Visible = True Then
-                If (LokalenGrid("LokActive", i).Value = True And LokalenGrid("BlockCol", i).Value = False) Then   'Alleen actieve ruimtes bewerken en niet blocked
-
-
-                    If LokalenGrid("Mic" & Input.ToString, i).Value = True Then
-                        Output = Strings.Split(LokalenGrid("NrCol", i).Value(), "_")
-                        If Val(Output(0)) = "2" Then
-                            RelayBits(Val(Output(0)), Val(Output(1)), Val(Output(2))) = True
-                        End If
-                    End If
-                End If
-            End If
-        Next
-        RelayData = Nothing
-
-        For T = 0 To 14
-            For i = 1 To 9
-                If RelayBits(2, T, i) = True Then
-                    RelayData = RelayData & "1"
-                Else
-                    RelayData = RelayData & "0"
-                End If
-            Next
-            RelayData = StrReverse(RelayData)
-            RelayBytes1(T) = BinToDec(RelayData)
-            RelayData = Nothing
-        Next
-
-        Sender = Nothing
-        For i = 0 To 15
-            If i = 1 Then
-            ElseIf i > 1 Then
-                grpstring = "CheckBoxInt2_" & Format(i - 1, "00")
-                Dim chkbox As CheckBox
-                For Each grp2 As Object In SlavesInt2GroupBox.Controls
-                    If grp2.Name = grpstring Then
-                        chkbox = TryCast(grp2, CheckBox)
-                        If chkbox.Checked = True Then Exit For
-                    End If
-                Next
-
-                If chkbox.Checked = False Then Continue For
-                If Mid(CardStatus2, i - 1, 1) = "1" Then Sender = Sender & SetRelais(i,
-                            RelayBytes1(i - 1)) & vbTab
-            Else
-                Sender = Sender & SetRelais(i, RelayBytes1(i)) & vbTab
-            End If
-        Next
-        Return Sender
+        Return SetRelaysRS232(2, "Mic" & Input.ToString)
     End Function
 
     ''' <summary>
     ''' Interface-2 counterpart of ResetRelaysOmroepRS232_MicInt1.
     ''' </summary>
     Function ResetRelaysOmroepRS232_MicInt2(ByVal Input As Integer) As String 'Reset alle relais van CardStatus
-        Dim Sender As String = Nothing
-        For T = 0 To 14
-            RelayBytes1(T) = 0
-        Next
-        For i = 0 To 15
-            If i = 1 Then
-            ElseIf i > 1 Then
-                Dim grpstring As String
-                grpstring = "CheckBoxInt2_" & Format(i - 1, "00")
+        Return ResetRelaysRS232(2)
+    End Function
 
-                Dim chkbox As CheckBox
-                For Each grp2 As Object In SlavesInt2GroupBox.Controls
-                    If grp2.Name = grpstring Then
-                        chkbox = TryCast(grp2, CheckBox)
-                        If chkbox.Checked = True Then Exit For
-                    End If
-                Next
-
-                If chkbox.Checked = False Then Continue For
-                If Mid(CardStatus2, i - 1, 1) = "1" Then Sender = Sender & SetRelais(i,
-                            RelayBytes1(i - 1)) & vbTab
-
-            Else
-                Sender = Sender & SetRelais(i, RelayBytes1(i)) & vbTab
-            End If
-        Next
+    ''' <summary>
+    ''' Rooms ticked in column "Input" &amp; Input (inputs 9 to 16 belong to interface 2). With
+    ''' PCAudio the PC audio token follows on the serial transport, as after a bell.
+    ''' </summary>
+    Function SetRelaysInputRS232_1(ByVal Input As Integer, ByVal PCAudio As Boolean) As String
+        Dim Sender As String = SetRelaysRS232(1, "Input" & Input.ToString)
+        If PCAudio And SerieleRadio.Checked = True Then Sender += (AudioIntPC + vbTab)
         Return Sender
+    End Function
+
+    Function SetRelaysInputRS232_2(ByVal Input As Integer, ByVal PCAudio As Boolean) As String
+        Dim Sender As String = SetRelaysRS232(2, "Input" & Input.ToString)
+        If PCAudio And SerieleRadio.Checked = True Then Sender += (AudioIntPC + vbTab)
+        Return Sender
+    End Function
+
+    ''' <summary>
+    ''' Like the bell reset, this switches every relay of the interface off, whatever the input.
+    ''' </summary>
+    Function ResetRelaysInputRS232_1(ByVal Input As Integer) As String
+        Return ResetRelaysLTRS232_1()
+    End Function
+
+    Function ResetRelaysInputRS232_2(ByVal Input As Integer) As String
+        Return ResetRelaysLTRS232_2()
+    End Function
+
+    ''' <summary>
+    ''' The silent alarm has no column of its own: it switches the rooms of its input.
+    ''' </summary>
+    Function SetRelaysStillRS232_1(ByVal Input As Integer, ByVal PCAudio As Boolean) As String
+        Return SetRelaysInputRS232_1(Input, PCAudio)
+    End Function
+
+    Function SetRelaysStillRS232_2(ByVal Input As Integer, ByVal PCAudio As Boolean) As String
+        Return SetRelaysInputRS232_2(Input, PCAudio)
+    End Function
+
+    Function ResetRelaysStillRS232_1(ByVal Input As Integer) As String
+        Return ResetRelaysLTRS232_1()
+    End Function
+
+    Function ResetRelaysStillRS232_2(ByVal Input As Integer) As String
+        Return ResetRelaysLTRS232_2()
+    End Function
+
+    ''' <summary>
+    ''' The rooms of the input announcements held in InpOmroepCheck (SetOmroep), framed as for a
+    ''' microphone. Every caller passes 0.
+    ''' </summary>
+    Function SetRelaysInputOmroepRS232_1(ByVal Input As Integer) As String
+        Return SetRelaysRS232(1, Nothing)
+    End Function
+
+    Function SetRelaysInputOmroepRS232_2(ByVal Input As Integer) As String
+        Return SetRelaysRS232(2, Nothing)
     End Function
 
 

@@ -1,6 +1,15 @@
 Partial Public Class Config
     Inherits System.Windows.Forms.Form
 
+    Public Sub SendStatus1(ByVal BinValue As String)
+        Dim Tempstring As String = "CardStatus1" & Chr(255) & Me.MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
+        Dim array() As Byte = System.Text.Encoding.Default.GetBytes(BinValue)
+        For i As Integer = 0 To array.Length - 1
+            Tempstring &= Chr(array(i))
+        Next
+        SendTCPToAll(Tempstring)
+    End Sub
+
     Public Sub SendStatus2(ByVal BinValue As String)
         ' Every message has the form name, Chr(255), server IP, Chr(255), server port, Chr(255),
         ' then the payload. Each byte of the ANSI-encoded payload is added as one character.
@@ -8,6 +17,21 @@ Partial Public Class Config
         Dim array() As Byte = System.Text.Encoding.Default.GetBytes(BinValue)
         For i As Integer = 0 To array.Length - 1
             Tempstring &= Chr(array(i))
+        Next
+        SendTCPToAll(Tempstring)
+    End Sub
+
+    Public Sub SendAllClientsActive()
+        ' The payload has one character per client slot: "1" while the slot is ticked and its
+        ' keep-alive runs, else "0". A client's ClientActive echoes these flags; a "0" for its
+        ' own slot makes ReceiveTimer_Tick send it all data.
+        Dim Tempstring As String = "AllClientsActive" & Chr(255) & Me.MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
+        For i As Integer = 0 To 3
+            If ClientGrid.Item("CLActive", i).Value = True And ClientActiveTimer(i) > 0 Then
+                Tempstring &= "1"
+            Else
+                Tempstring &= "0"
+            End If
         Next
         SendTCPToAll(Tempstring)
     End Sub
@@ -169,6 +193,30 @@ Partial Public Class Config
         End Try
     End Function
 
+    Public Function SendTCPClient(ByVal IP As String, ByVal Port As UInteger, ByVal Data As String) As Boolean
+        Return SendTCP(Tcp1, IP, Port, Data)
+    End Function
+
+    Public Function SendTCPClient2(ByVal IP As String, ByVal Port As UInteger, ByVal Data As String) As Boolean
+        Return SendTCP(Tcp2, IP, Port, Data)
+    End Function
+
+    Private Function SendTCP(ByVal Tcp As Dart.Sockets.Tcp, ByVal IP As String, ByVal Port As Integer, ByVal Data As String) As Boolean
+        ' One message per connection: the receiver reads up to the close. Workers and the UI
+        ' thread share the component, so one send runs at a time. Any failure gives False.
+        SyncLock Tcp
+            Try
+                Tcp.Connect(IP, Port)
+                Tcp.Send(System.Text.Encoding.Default.GetBytes(Data))
+                Return True
+            Catch ex As Exception
+                Return False
+            Finally
+                Tcp.Close()
+            End Try
+        End SyncLock
+    End Function
+
     Public Function SendTCPToAllExcept(ByVal Tempstring As String, ByVal ip As String, ByVal port As String)
         Try
             For i As Integer = 0 To 3
@@ -243,7 +291,7 @@ Partial Public Class Config
         SendTCPToAll(Tempstring)
     End Function
 
-    Public Function SendBusy(ByVal Busy As Boolean, ByVal BusyMess As String, ByVal Input As String)
+    Public Function SendBusy(ByVal Busy As Boolean, Optional ByVal BusyMess As String = "", Optional ByVal Input As String = "")
         ' Val gives 0 for non-numeric text, so anything outside inputs 1 to 18 is sent as an empty
         ' input. ID is taken after this check and keeps the number or the empty string.
         If Val(Input) < 1 Or Val(Input) > 18 Then Input = ""    'Geen ingang ruis ingangen die niet bestaan doorsturen, geeft nogal vreemde messages

@@ -2361,6 +2361,7 @@ Partial Class Config
         Me.LestijdGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle19
         Me.LestijdGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
         Me.LestijdGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.LTMaandag, Me.LTDinsdag, Me.LTWoensdag, Me.LTDonderdag, Me.LTVrijdag, Me.LTZaterdag, Me.LTZondag})
+        Me.LestijdGrid.ContextMenuStrip = Me.RMLestijd
         Me.LestijdGrid.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
         Me.LestijdGrid.EnableHeadersVisualStyles = False
         Me.LestijdGrid.Location = New System.Drawing.Point(15, 32)
@@ -3153,7 +3154,6 @@ Partial Class Config
         '
         Me.SerialPort1.BaudRate = 38400
         Me.SerialPort1.PortName = "COM3"
-        Me.SerialPort1.ReceivedBytesThreshold = 416
         Me.SerialPort1.WriteBufferSize = 4096
         '
         'SerialPort2

@@ -129,6 +129,120 @@ Partial Public Class Config
 
     End Sub
 
+    ' The group is switched by a click or arrow key, not by the designer's Checked. Every edit
+    ' below saves the grid at once, so switching only loads.
+    Private Sub LRGrp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LRGrp1.Click, LRGrp2.Click, LRGrp3.Click, LRGrp4.Click, LRGrp5.Click, LRGrp6.Click, LRGrp7.Click, LRGrp8.Click
+        LoadArrayToLTGrid()
+    End Sub
+
+    ' One time copied by Kopieren or Knippen; whole days go to LTDagClipbord.
+    Private LTClipbord As String
+
+    Private Sub LTKopieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LTKopieren.Click
+        LTClipbord = LestijdGrid.CurrentCell.Value
+    End Sub
+
+    Private Sub LTKnippen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LTKnippen.Click
+        LTKopieren_Click(sender, e)
+        LestijdGrid.CurrentCell.Value = Nothing
+        LTDagSluiten(LestijdGrid.CurrentCell.ColumnIndex)
+    End Sub
+
+    Private Sub LTPlakken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LTPlakken.Click
+        If LTClipbord <> "" Then LTTijdZetten(LTClipbord)
+    End Sub
+
+    Private Sub LTWijzigen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LTWijzigen.Click
+        Dim Dag As Integer = LestijdGrid.CurrentCell.ColumnIndex
+        Dim Rij As Integer = LestijdGrid.CurrentCell.RowIndex
+        Dim Tijd As Object = LestijdGrid(Dag, Rij).Value
+        Dim Stap As Integer = 0
+
+        ' An empty cell starts at the time above it plus the Interval (minutes) under Wijzigen.
+        If Tijd & "" = "" And Rij > 0 Then Tijd = LestijdGrid(Dag, Rij - 1).Value : Stap = Val(LTIntervalCombo.Text)
+        If IsDate(Tijd) Then Tijdpakker.Value = Today.Add(CDate(Tijd).TimeOfDay).AddMinutes(Stap)
+        ' The picker is one cell in size and is laid over the cell it edits.
+        Tijdpakker.Location = LestijdGrid.Location + New Size(LestijdGrid.GetCellDisplayRectangle(Dag, Rij, False).Location)
+        Tijdpakker.Visible = True
+        Tijdpakker.Focus()
+    End Sub
+
+    Private Sub Tijdpakker_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Tijdpakker.KeyPress
+        ' Enter writes the time as "HH:mm", the form SecondTimer compares with; Escape drops it.
+        If e.KeyChar = Chr(13) Then LTTijdZetten(Format(Tijdpakker.Value, "HH:mm"))
+        If e.KeyChar = Chr(13) Or e.KeyChar = Chr(27) Then
+            EscFlag = (e.KeyChar = Chr(27))
+            Tijdpakker.Visible = False
+            LestijdGrid.Focus()
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub LestijdGrid_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles LestijdGrid.KeyPress
+        ' The grid is read-only: Enter or a digit opens the time picker on the current cell.
+        If e.KeyChar = Chr(13) Or Char.IsDigit(e.KeyChar) Then LTWijzigen_Click(sender, e)
+    End Sub
+
+    Private Sub DagKopieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DagKopieren.Click
+        ReDim LTDagClipbord(LestijdGrid.RowCount - 1)
+        For I As Integer = 0 To LestijdGrid.RowCount - 1
+            LTDagClipbord(I) = LestijdGrid(LestijdGrid.CurrentCell.ColumnIndex, I).Value
+        Next
+    End Sub
+
+    Private Sub DagKnippen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DagKnippen.Click
+        DagKopieren_Click(sender, e)
+        For I As Integer = 0 To LestijdGrid.RowCount - 1
+            LestijdGrid(LestijdGrid.CurrentCell.ColumnIndex, I).Value = Nothing
+        Next
+        SaveLTGridToArray()
+    End Sub
+
+    Private Sub DagPlakken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DagPlakken.Click
+        ' The grid grows to the copied day; cells below it are emptied.
+        If LestijdGrid.RowCount < LTDagClipbord.Length Then LestijdGrid.RowCount = LTDagClipbord.Length
+        For I As Integer = 0 To LestijdGrid.RowCount - 1
+            If I < LTDagClipbord.Length Then LestijdGrid(LestijdGrid.CurrentCell.ColumnIndex, I).Value = LTDagClipbord(I) Else LestijdGrid(LestijdGrid.CurrentCell.ColumnIndex, I).Value = Nothing
+        Next
+        SaveLTGridToArray()
+    End Sub
+
+    ' The week of the group on screen goes to the group in the item's name: GroupCopy5 to 5.
+    Private Sub GroupCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupCopy1.Click, GroupCopy2.Click, GroupCopy3.Click, GroupCopy4.Click, GroupCopy5.Click, GroupCopy6.Click, GroupCopy7.Click, GroupCopy8.Click
+        Dim Van As Integer = Val(Mid(LestijdTab.Controls.OfType(Of RadioButton).First(Function(r) r.Checked).Name, 6))
+        Dim Naar As Integer = Val(Mid(sender.Name, 10))
+
+        For Dag As Integer = 0 To UBound(LTGrp, 2)
+            For Rij As Integer = 0 To UBound(LTGrp, 3)
+                LTGrp(Naar, Dag, Rij) = LTGrp(Van, Dag, Rij)
+            Next
+        Next
+    End Sub
+
+    Private Sub LTTijdZetten(ByVal Tijd As String)
+        Dim Dag As Integer = LestijdGrid.CurrentCell.ColumnIndex
+        Dim Rij As Integer = LestijdGrid.CurrentCell.RowIndex
+
+        ' The empty last row for new entries keeps no value, so it becomes a real row first.
+        If Rij = LestijdGrid.NewRowIndex Then LestijdGrid.Rows.Add()
+        LestijdGrid(Dag, Rij).Value = Tijd
+        LTDagSluiten(Dag)
+    End Sub
+
+    Private Sub LTDagSluiten(ByVal Dag As Integer)
+        Dim Vrij As Integer = 0
+
+        ' SecondTimer stops at a day's first empty time, so the times below a gap move up.
+        For Rij As Integer = 0 To LestijdGrid.RowCount - 1
+            If LestijdGrid(Dag, Rij).Value & "" <> "" Then
+                LestijdGrid(Dag, Vrij).Value = LestijdGrid(Dag, Rij).Value
+                If Vrij < Rij Then LestijdGrid(Dag, Rij).Value = Nothing
+                Vrij += 1
+            End If
+        Next
+        SaveLTGridToArray()
+    End Sub
+
     Private Sub CheckBoxInt1_14_CheckedChanged(sender As Object, e As System.EventArgs) Handles CheckBoxInt2_14.CheckedChanged, CheckBoxInt2_02.CheckedChanged, CheckBoxInt2_13.CheckedChanged, CheckBoxInt2_01.CheckedChanged, CheckBoxInt2_12.CheckedChanged, CheckBoxInt2_03.CheckedChanged, CheckBoxInt2_11.CheckedChanged, CheckBoxInt2_04.CheckedChanged, CheckBoxInt2_10.CheckedChanged, CheckBoxInt2_05.CheckedChanged, CheckBoxInt2_09.CheckedChanged, CheckBoxInt2_06.CheckedChanged, CheckBoxInt2_08.CheckedChanged, CheckBoxInt2_07.CheckedChanged, CheckBoxInt1_14.CheckedChanged, CheckBoxInt1_13.CheckedChanged, CheckBoxInt1_12.CheckedChanged, CheckBoxInt1_11.CheckedChanged, CheckBoxInt1_10.CheckedChanged, CheckBoxInt1_09.CheckedChanged, CheckBoxInt1_08.CheckedChanged, CheckBoxInt1_07.CheckedChanged, CheckBoxInt1_06.CheckedChanged, CheckBoxInt1_05.CheckedChanged, CheckBoxInt1_04.CheckedChanged, CheckBoxInt1_03.CheckedChanged, CheckBoxInt1_02.CheckedChanged, CheckBoxInt1_01.CheckedChanged
 
         ShowABRows()
@@ -278,7 +392,7 @@ Partial Public Class Config
         Dim Line As String = Nothing
 
         ConvertWav.StartInfo.FileName = "Lame.exe"
-        ConvertWav.StartInfo.Arguments = " --nohist --preset medium """ & WavFile
+        ConvertWav.StartInfo.Arguments = " --nohist --preset medium """ & WavFile & """"
         ConvertWav.StartInfo.CreateNoWindow = True
         ConvertWav.StartInfo.UseShellExecute = False
         ConvertWav.StartInfo.RedirectStandardOutput = True

@@ -1,0 +1,184 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports SHP8_Plus_Server
+
+' Interface-card commands, relay builders and card inputs. In network mode the two cards are
+' loopback listeners that keep every text the server sends them (one connection per send).
+Public Class CardTests
+
+    Private Class Kaart
+        Implements IDisposable
+        Private ReadOnly L As New TcpListener(IPAddress.Loopback, 0)
+        Public ReadOnly Frames As New Concurrent.ConcurrentQueue(Of String)
+        Public ReadOnly Port As Integer
+
+        Public Sub New()
+            L.Start()
+            Port = CType(L.LocalEndpoint, IPEndPoint).Port
+            Dim t As New Threading.Thread(Sub()
+                                              Try
+                                                  Do
+                                                      Using c As TcpClient = L.AcceptTcpClient(), ms As New IO.MemoryStream
+                                                          c.GetStream().CopyTo(ms)
+                                                          Frames.Enqueue(System.Text.Encoding.Default.GetString(ms.ToArray()))
+                                                      End Using
+                                                  Loop
+                                              Catch ex As Exception
+                                              End Try
+                                          End Sub)
+            t.IsBackground = True
+            t.Start()
+        End Sub
+
+        Public Function Got(ByVal frame As String) As Boolean
+            Dim until As Date = Now.AddSeconds(5)
+            While Not Frames.Contains(frame) And Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            End While
+            Return Frames.Contains(frame)
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            L.Stop()
+        End Sub
+    End Class
+
+    ''' <summary>The server in network mode with card k1 as interface 1 (and client 1) and k2 as interface 2.</summary>
+    Private Shared Function Server(ByVal k1 As Kaart, ByVal k2 As Kaart) As Config
+        Variables.DemoMode = False
+        Variables.DataDir = Dialogs.TempDir() & "/"
+        Variables.Int1Active = True
+        Variables.Int2Active = True
+        ' No job runs, no frame waits, all inputs are NO and none was seen yet.
+        Variables.AlarmOn = False : Variables.CalAlarmOn = False : Variables.StilAlarmOn = False : Variables.BHVAlarmOn = False
+        Variables.CallOn = False : Variables.MusicOn = False : Variables.LTOn = False
+        Variables.Ser1Queue.Clear() : Variables.Ser2Queue.Clear()
+        Variables.InputMask = "" : Variables.InputMask2 = ""
+        Variables.InputsInt1_NO_NC_Mask = "000000000" : Variables.InputsInt2_NO_NC_Mask = "000000000"
+        Variables.ClientActiveTimer(0) = 30
+        PlayMP3.InitializeBackgroundWorker()   ' as Config_Load does
+        Dim f As New Config
+        f.NetwerkRadio.Checked = True
+        f.ClientGrid.RowCount = 4
+        f.ClientGrid.Item("CLActive", 0).Value = True
+        f.ClientGrid.Item("CLIPAdres", 0).Value = "127.0.0.1"
+        f.ClientGrid.Item("CLDataPort", 0).Value = k1.Port.ToString
+        f.AudioStreamingGrid.RowCount = 2
+        For r As Integer = 0 To 1
+            f.AudioStreamingGrid.Item("AudioIntActive", r).Value = True
+            f.AudioStreamingGrid.Item("AudioIntIP", r).Value = "127.0.0.1"
+            f.AudioStreamingGrid.Item("AudioIntDataPort", r).Value = If(r = 0, k1, k2).Port.ToString
+        Next
+        ' Config_Load makes these columns.
+        For Each kolom As String In {"LT2", "Input1", "Input3", "Input9"}
+            f.LokalenGrid.Columns.Add(New DataGridViewCheckBoxColumn With {.Name = kolom})
+        Next
+        Return f
+    End Function
+
+    ''' <summary>A room w_ff_r (interface, card, relay), ticked in one column.</summary>
+    Private Shared Function Lokaal(ByVal f As Config, ByVal nr As String, ByVal kolom As String, Optional ByVal actief As Boolean = True, Optional ByVal blocked As Boolean = False) As DataGridViewRow
+        Dim i As Integer = f.LokalenGrid.Rows.Add()
+        f.LokalenGrid("NrCol", i).Value = nr
+        f.LokalenGrid("LokActive", i).Value = actief
+        f.LokalenGrid("BlockCol", i).Value = blocked
+        f.LokalenGrid(kolom, i).Value = True
+        Return f.LokalenGrid.Rows(i)
+    End Function
+
+    <Fact>
+    Public Sub CommandsSendTheirFramesWithXorChecksum()
+        Using k1 As New Kaart, k2 As New Kaart, f As Config = Server(k1, k2)
+            f.SendSatReq1()
+            f.SendGetInputs1()
+            f.SendReset1()
+            f.SendStatus1("100000000000000")
+            Assert.True(k1.Got("I0400010D0008O"))
+            Assert.True(k1.Got("I040001010004O"))
+            Assert.True(k1.Got("I0200FEFCO"))
+            Assert.EndsWith("      Config fout reset int. 1" & vbNewLine, File.ReadAllText(Variables.DataDir & "Log.txt"))
+            Assert.True(k1.Got("CardStatus1" & Chr(255) & f.MyIPCombo.Text & Chr(255) & f.DataServerPort.Text & Chr(255) & "100000000000000"))
+
+            ' A contact type changed on interface 2 re-reads interface 2's inputs.
+            Variables.StartupFlag = False
+            f.Int2InputsGrid.RowCount = 8
+            f.Int2InputsGrid.Item("Int2ContactType", 0).Value = "NC"
+            Variables.StartupFlag = True
+            Assert.True(k2.Got("I040001010004O"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InputBuilderSwitchesVisibleActiveUnblockedRoomsOnTickedPresentCards()
+        Using k1 As New Kaart, k2 As New Kaart, f As Config = Server(k1, k2)
+            f.SerieleRadio.Checked = True
+            Lokaal(f, "1_00_1", "Input3")
+            Lokaal(f, "1_00_2", "Input3", blocked:=True)
+            Lokaal(f, "1_00_3", "Input3", actief:=False)
+            Lokaal(f, "1_00_4", "Input3").Visible = False
+            Lokaal(f, "1_00_5", "Input1")
+            Lokaal(f, "1_01_2", "Input3")   ' extension card 1 (address 2): ticked and present
+            Lokaal(f, "1_02_1", "Input3")   ' card 2: ticked, absent
+            Lokaal(f, "1_03_1", "Input3")   ' card 3: present, not ticked
+            Lokaal(f, "2_00_3", "Input3")
+            f.CheckBoxInt1_01.Checked = True
+            f.CheckBoxInt1_02.Checked = True
+            Variables.CardStatus1 = "101000000000000"
+            Dim PC As String = "I0500030B00020FO" & vbTab
+            Assert.Equal("I0600030A0001000EO" & vbTab & "I0602030A0002000FO" & vbTab & PC, f.SetRelaysInputRS232_1(3, True))
+            Assert.Equal("I0600030A0004000BO" & vbTab & PC, f.SetRelaysInputRS232_2(3, True))
+
+            ' An Omroep input holds its rooms for the microphone call, which brings its own audio.
+            f.SetOmroep(True, 3)
+            Assert.Equal("I0600030A0001000EO" & vbTab & "I0602030A0002000FO" & vbTab, f.SetRelaysInputOmroepRS232_1(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InputFramesStartMuziekLestijdAndOntruiming()
+        Using k1 As New Kaart, k2 As New Kaart, f As Config = Server(k1, k2)
+            Lokaal(f, "1_00_2", "Input1")
+            Lokaal(f, "1_00_3", "LT2")
+            Lokaal(f, "1_00_1", "Input9")
+            f.SoundsGrid.RowCount = 8
+            f.SoundsGrid.Item("SoundsCombo", 1).Value = "Toon 2"
+            f.SoundsGrid.Item("RS232Volume", 1).Value = 0.5
+            f.Int1InputsGrid.RowCount = 8
+            f.Int2InputsGrid.RowCount = 8
+            f.Int1InputsGrid.Item("Int1InputActive", 0).Value = True
+            f.Int1InputsGrid.Item("Int1InputFunction", 0).Value = "Muziek"
+            f.Int1InputsGrid.Item("Int1InputActive", 1).Value = True
+            f.Int1InputsGrid.Item("Int1InputFunction", 1).Value = "Lestijd 2"
+            f.Int2InputsGrid.Item("Int2InputActive", 0).Value = True
+            f.Int2InputsGrid.Item("Int2InputFunction", 0).Value = "Ontruiming"
+
+            ' Interface 1, input 1 on: music in the rooms of Input1.
+            Variables.Ser1Queue.Enqueue("I0600010100010007O")
+            Dialogs.Raise(f, "SerialTimer_Tick")
+            Assert.True(Variables.MusicOn)
+            Assert.True(k1.Got("I0600030A0002000DO"))
+
+            ' Input 2 on as well: bell 2 rings in the rooms of LT2, on the card's own player.
+            Variables.Ser1Queue.Enqueue("I0600010100030005O")
+            Dialogs.Raise(f, "SerialTimer_Tick")
+            Assert.True(Variables.ManualLT)
+            Assert.True(k1.Got("I0600030A0004000BO" & "I0500030B00101DO"))
+            Dim until As Date = Now.AddSeconds(20)
+            While Variables.LTOn And Now < until
+                Variables.LestijdCancel = True
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+
+            ' Interface 2, input 1 (input 9) on: evacuation in the rooms of Input9.
+            Variables.Ser2Queue.Enqueue("I0600010100010007O")
+            Dialogs.Raise(f, "SerialTimer2_Tick")
+            Assert.True(Variables.AlarmOn)
+            Assert.True(k1.Got("I0600030A0001000EO"))
+            Variables.AlarmOn = False
+            Variables.MusicOn = False
+        End Using
+    End Sub
+
+End Class
