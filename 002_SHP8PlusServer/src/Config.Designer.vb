@@ -1891,7 +1891,7 @@ Partial Class Config
         DataGridViewCellStyle43.SelectionForeColor = System.Drawing.Color.White
         Me.OtherSounddescription.DefaultCellStyle = DataGridViewCellStyle43
         Me.OtherSounddescription.HeaderText = "Omschrijving"
-        Me.OtherSounddescription.Name = "OtherSounddescription"
+        Me.OtherSounddescription.Name = "OtherSoundDescription"
         Me.OtherSounddescription.ReadOnly = True
         Me.OtherSounddescription.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.OtherSounddescription.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
