@@ -64,12 +64,13 @@ Public Class ServiceTests
     <Fact>
     Public Sub StAppsStartStopsAndRemovesTheService()
         Using p As Process = StartRegisteredProgram()
-            ' Any CD code lets the start go past the Serial dialog; this one is wrong.
+            ' The start ends the program without a CD code after the Serial dialog: the test stands
+            ' behind that check with a code that the dialog refuses, and takes it away again.
             Registry.SetValue("HKEY_CLASSES_ROOT\SHP8Plus\Registration", "CDCODE", "A0000-B0000-C0000-D0000-E0000")
             Try
                 Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(New MainAutoRun, "MainAutoRun_Activated"))
-            Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is ObjectDisposedException
-                ' Under Mono, Serial.ShowDialog throws after Serial disposes itself in its Load.
+            Finally
+                Registry.ClassesRoot.OpenSubKey("SHP8Plus\Registration", True).DeleteValue("CDCODE", False)
             End Try
             Assert.StartsWith("De service SHP8PlusServer is nog gestart", Dialogs.Messages.First())
             Assert.True(Eventually(Function() p.HasExited AndAlso Registered() Is Nothing))

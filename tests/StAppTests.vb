@@ -108,7 +108,6 @@ Public Class StAppTests
 
     <Fact>
     Public Sub TheActivationRefusesAWrongLicenceCode()
-        Registry.SetValue(RegKey, "CDCODE", "A0000-B0000-C0000-D0000-E0000")
         Dim f As New MainAutoRun
         For Each t As TextBox In {f.TextBox2, f.TextBox3, f.TextBox4, f.TextBox5, f.TextBox6}
             t.Text = "AAAAA"

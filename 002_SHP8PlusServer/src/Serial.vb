@@ -437,7 +437,7 @@ Public Class Serial
 
         If CDCODE <> "" Then
 
-            Dispose()
+            Close()
 
         Else
 
