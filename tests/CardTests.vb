@@ -1,51 +1,11 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports SHP8_Plus_Server
 
 ' Interface-card commands, relay builders and card inputs. In network mode the two cards are
 ' loopback listeners that keep every text the server sends them (one connection per send).
 Public Class CardTests
 
-    Private Class Kaart
-        Implements IDisposable
-        Private ReadOnly L As New TcpListener(IPAddress.Loopback, 0)
-        Public ReadOnly Frames As New Concurrent.ConcurrentQueue(Of String)
-        Public ReadOnly Port As Integer
-
-        Public Sub New()
-            L.Start()
-            Port = CType(L.LocalEndpoint, IPEndPoint).Port
-            Dim t As New Threading.Thread(Sub()
-                                              Try
-                                                  Do
-                                                      Using c As TcpClient = L.AcceptTcpClient(), ms As New IO.MemoryStream
-                                                          c.GetStream().CopyTo(ms)
-                                                          Frames.Enqueue(System.Text.Encoding.Default.GetString(ms.ToArray()))
-                                                      End Using
-                                                  Loop
-                                              Catch ex As Exception
-                                              End Try
-                                          End Sub)
-            t.IsBackground = True
-            t.Start()
-        End Sub
-
-        Public Function Got(ByVal frame As String) As Boolean
-            Dim until As Date = Now.AddSeconds(5)
-            While Not Frames.Contains(frame) And Now < until
-                Application.DoEvents()
-                Threading.Thread.Sleep(10)
-            End While
-            Return Frames.Contains(frame)
-        End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            L.Stop()
-        End Sub
-    End Class
-
     ''' <summary>The server in network mode with card k1 as interface 1 (and client 1) and k2 as interface 2.</summary>
-    Private Shared Function Server(ByVal k1 As Kaart, ByVal k2 As Kaart) As Config
+    Private Shared Function Server(ByVal k1 As Listener, ByVal k2 As Listener) As Config
         Variables.DemoMode = False
         Variables.DataDir = Dialogs.TempDir() & "/"
         Variables.Int1Active = True
@@ -89,7 +49,7 @@ Public Class CardTests
 
     <Fact>
     Public Sub CommandsSendTheirFramesWithXorChecksum()
-        Using k1 As New Kaart, k2 As New Kaart, f As Config = Server(k1, k2)
+        Using k1 As New Listener, k2 As New Listener, f As Config = Server(k1, k2)
             f.SendSatReq1()
             f.SendGetInputs1()
             f.SendReset1()
@@ -111,7 +71,7 @@ Public Class CardTests
 
     <Fact>
     Public Sub InputBuilderSwitchesVisibleActiveUnblockedRoomsOnTickedPresentCards()
-        Using k1 As New Kaart, k2 As New Kaart, f As Config = Server(k1, k2)
+        Using k1 As New Listener, k2 As New Listener, f As Config = Server(k1, k2)
             f.SerieleRadio.Checked = True
             Lokaal(f, "1_00_1", "Input3")
             Lokaal(f, "1_00_2", "Input3", blocked:=True)
@@ -137,7 +97,7 @@ Public Class CardTests
 
     <Fact>
     Public Sub InputFramesStartMuziekLestijdAndOntruiming()
-        Using k1 As New Kaart, k2 As New Kaart, f As Config = Server(k1, k2)
+        Using k1 As New Listener, k2 As New Listener, f As Config = Server(k1, k2)
             Lokaal(f, "1_00_2", "Input1")
             Lokaal(f, "1_00_3", "LT2")
             Lokaal(f, "1_00_1", "Input9")

@@ -8,46 +8,6 @@ Public Class NetworkTests
 
     Private Shared ReadOnly Y As String = Chr(255)
 
-    Private Class FakeClient
-        Implements IDisposable
-        Private ReadOnly L As New TcpListener(IPAddress.Loopback, 0)
-        Public ReadOnly Messages As New Concurrent.ConcurrentQueue(Of String)
-        Public ReadOnly Port As Integer
-
-        Public Sub New()
-            L.Start()
-            Port = CType(L.LocalEndpoint, IPEndPoint).Port
-            Dim t As New Threading.Thread(Sub()
-                                              Try
-                                                  Do
-                                                      Using c As TcpClient = L.AcceptTcpClient(), ms As New IO.MemoryStream
-                                                          c.GetStream().CopyTo(ms)
-                                                          Messages.Enqueue(System.Text.Encoding.Default.GetString(ms.ToArray()))
-                                                      End Using
-                                                  Loop
-                                              Catch ex As Exception
-                                              End Try
-                                          End Sub)
-            t.IsBackground = True
-            t.Start()
-        End Sub
-
-        Public Function Has(ByVal start As String) As Boolean
-            Return Messages.Any(Function(m) m.StartsWith(start))
-        End Function
-
-        Public Sub Send(ByVal f As Config, ByVal msg As String)
-            Using c As New TcpClient("127.0.0.1", CInt(f.DataServerPort.Text))
-                Dim b As Byte() = System.Text.Encoding.Default.GetBytes(msg)
-                c.GetStream().Write(b, 0, b.Length)
-            End Using
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            L.Stop()
-        End Sub
-    End Class
-
     Private Shared Function FreePort() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
@@ -55,8 +15,16 @@ Public Class NetworkTests
         l.Stop()
     End Function
 
+    ' Sends msg to the data server as a client would.
+    Private Shared Sub Send(ByVal f As Config, ByVal msg As String)
+        Using c As New TcpClient("127.0.0.1", CInt(f.DataServerPort.Text))
+            Dim b As Byte() = System.Text.Encoding.Default.GetBytes(msg)
+            c.GetStream().Write(b, 0, b.Length)
+        End Using
+    End Sub
+
     ' The server as Config_Load leaves it, with the given clients ticked in ClientGrid slots 0..n.
-    Private Shared Function StartServer(ByVal ParamArray clients() As FakeClient) As Config
+    Private Shared Function StartServer(ByVal ParamArray clients() As Listener) As Config
         Variables.DemoMode = False
         Variables.DataDir = Dialogs.TempDir() & "/"
         Variables.AlarmOn = False
@@ -109,12 +77,12 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub ClientActiveGetsAllDataFiles()
-        Using a As New FakeClient, f As Config = StartServer(a)
+        Using a As New Listener, f As Config = StartServer(a)
             Dim files As String() = {"Clients.Dat", "Config.Dat", "ABData2.Dat", "AudioStreaming.Dat", "GrpData.Dat", "Users.Dat", "Lestijden.Dat", "Inputs.Dat"}
             For Each n As String In files
                 IO.File.WriteAllBytes(Variables.DataDir & n, System.Text.Encoding.Default.GetBytes("5," & n & ",é" & Y & vbCrLf))
             Next
-            a.Send(f, "ClientActive" & Y & "127.0.0.1" & Y & a.Port & Y & "ClientTrue" & Y & "x" & Y & "0000")
+            Send(f, "ClientActive" & Y & "127.0.0.1" & Y & a.Port & Y & "ClientTrue" & Y & "x" & Y & "0000")
             Assert.True(Pump(f, Function() a.Has(Header("AllClientsActive", f))))
             Assert.Contains("DemoMode" & Y & "False", a.Messages)
             For Each n As String In files
@@ -126,11 +94,11 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub ClientUsersDatIsSavedLoadedAndSentOn()
-        Using a As New FakeClient, b As New FakeClient, f As Config = StartServer(a, b)
+        Using a As New Listener, b As New Listener, f As Config = StartServer(a, b)
             Variables.ClientActiveTimer(0) = 30
             Variables.ClientActiveTimer(1) = 30
             Dim users As String = "5" & vbCrLf & "#TRUE#,""Jan de Vries"",""wachtwoord é""" & vbCrLf
-            a.Send(f, "Users.Dat" & Y & "127.0.0.1" & Y & a.Port & Y & users)
+            Send(f, "Users.Dat" & Y & "127.0.0.1" & Y & a.Port & Y & users)
             Assert.True(Pump(f, Function() b.Has(Header("Users.Dat", f))))
             Assert.Equal(System.Text.Encoding.Default.GetBytes(users), IO.File.ReadAllBytes(Variables.DataDir & "Users.Dat"))
             Assert.Equal("Jan de Vries", CStr(f.UserGrid.Item("FullName", 0).Value))
@@ -140,14 +108,14 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub ClientSetAlarmSwitchesCardRelaysAndMarksBusy()
-        Using a As New FakeClient, b As New FakeClient, f As Config = StartServer(a, b)
+        Using a As New Listener, b As New Listener, f As Config = StartServer(a, b)
             Dim card As SHP8Card.Card = StartCard(f)
             Try
                 Variables.Int1Active = True
                 Variables.ClientActiveTimer(0) = 30
                 Variables.ClientActiveTimer(1) = 30
                 ' Relays 1 and 3 of the master card (address 00).
-                a.Send(f, "SetAlarm" & Y & "127.0.0.1" & Y & a.Port & Y & "I0600030A0005000AO" & "TALNODEX" & Y & "True" & Y & "1")
+                Send(f, "SetAlarm" & Y & "127.0.0.1" & Y & a.Port & Y & "I0600030A0005000AO" & "TALNODEX" & Y & "True" & Y & "1")
                 Assert.True(Pump(f, Function() a.Has(Header("SystemBusy", f) & "True") And b.Has(Header("SystemBusy", f) & "True")))
                 Assert.Equal(5, card.Relays(0))
                 Assert.True(card.BusyLeds)
@@ -159,7 +127,7 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub CardStatusFrameMakesInt1ActiveAndGoesToClients()
-        Using a As New FakeClient, f As Config = StartServer(a)
+        Using a As New Listener, f As Config = StartServer(a)
             Variables.ClientActiveTimer(0) = 30
             ' The card reports its status at once: the master and an extension card at address 2.
             Dim card As SHP8Card.Card = StartCard(f, 1 Or 4)
