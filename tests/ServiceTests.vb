@@ -11,6 +11,7 @@ Imports StApp
 Public Class ServiceTests
     Implements IDisposable
 
+    Const RegKey As String = "HKEY_CLASSES_ROOT\SHP8Plus\Registration"
     Shared ReadOnly Bin As String = StApp.My.Application.Info.DirectoryPath
 
     Public Sub New()
@@ -48,15 +49,22 @@ Public Class ServiceTests
     End Function
 
     <Fact>
-    Public Sub OKRegistersTheServiceWithTheIniProgram()
+    Public Sub OKWritesTheSettingsAndRegistersTheService()
+        Dim DataDir As String = Dialogs.TempDir()
         Dim f As New MainAutoRun
-        Dialogs.Raise(f, "MainAutoRun_Load")
-        f.DirTb.Text = Dialogs.TempDir()
+        Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(f, "MainAutoRun_Load"))
+        f.DirTb.Text = DataDir
+        f.DataServerPort.Text = "43001"
         f.RadioNetwerk.Checked = True
         f.AutoStart.Checked = False
         f.SoftwareActivated = True
         Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(f, "OKButton_Click"))
         Assert.Empty(Dialogs.Messages)
+        Assert.Equal(DataDir, Registry.GetValue(RegKey, "DATADIR", Nothing))
+        Assert.Equal(f.MyIPCombo.Text & ":43001", Registry.GetValue(RegKey, "SERVERDATA", Nothing))
+        Assert.Equal("NETWERK", Registry.GetValue(RegKey, "INTERFACE_TYPE", Nothing))
+        Assert.True(File.Exists(Path.Combine(DataDir, "Clients.Dat")))
+        Assert.Contains("StartNow=false", File.ReadAllText(Path.Combine(Bin, "SHP8PlusServer.ini")))
         Assert.True(Eventually(Function() Registered()?("Description") IsNot Nothing))
         Assert.Equal(Bin & "\SHP8PlusServer.exe", Registered()("PathName"))
     End Sub
@@ -66,7 +74,7 @@ Public Class ServiceTests
         Using p As Process = StartRegisteredProgram()
             ' The start ends the program without a CD code after the Serial dialog: the test stands
             ' behind that check with a code that the dialog refuses, and takes it away again.
-            Registry.SetValue("HKEY_CLASSES_ROOT\SHP8Plus\Registration", "CDCODE", "A0000-B0000-C0000-D0000-E0000")
+            Registry.SetValue(RegKey, "CDCODE", "A0000-B0000-C0000-D0000-E0000")
             Try
                 Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(New MainAutoRun, "MainAutoRun_Activated"))
             Finally

@@ -61,23 +61,6 @@ Public Class StAppTests
     End Sub
 
     <Fact>
-    Public Sub OKWritesTheSettingsOnceActivated()
-        Dim DataDir As String = Dialogs.TempDir()
-        Dim f As MainAutoRun = Loaded(New MainAutoRun, DataDir)
-        f.DataServerPort.Text = "43001"
-        f.RadioNetwerk.Checked = True
-        f.AutoStart.Checked = False
-        f.SoftwareActivated = True
-        Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(f, "OKButton_Click"))
-        Assert.Empty(Dialogs.Messages)
-        Assert.Equal(DataDir, Registry.GetValue(RegKey, "DATADIR", Nothing))
-        Assert.Equal(f.MyIPCombo.Text & ":43001", Registry.GetValue(RegKey, "SERVERDATA", Nothing))
-        Assert.Equal("NETWERK", Registry.GetValue(RegKey, "INTERFACE_TYPE", Nothing))
-        Assert.Contains("SHP8PlusServer.exe", File.ReadAllText(Path.Combine(StApp.My.Application.Info.DirectoryPath, "SHP8PlusServer.ini")))
-        Assert.True(File.Exists(Path.Combine(DataDir, "Clients.Dat")))
-    End Sub
-
-    <Fact>
     Public Sub AnInvalidAddressOrPortStopsOK()
         Dim f As MainAutoRun = Loaded(New MainAutoRun)
         f.SoftwareActivated = True
