@@ -106,6 +106,22 @@ Public Class DataFilesTests
     End Sub
 
     <Fact>
+    Public Sub ANewRoomCountNumbersTheRoomsAsTheRelayBuildersReadThem()
+        Dim s As Config = Server()
+        Variables.StartupFlag = False
+        Try
+            CType(GetType(Config).GetProperty("MaxAB", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(s), ComboBox).SelectedItem = "16"
+        Finally
+            Variables.StartupFlag = True
+        End Try
+        Assert.Equal(17, s.LokalenGrid.RowCount)
+        Assert.Equal("1_00_1", s.LokalenGrid("NrCol", 0).Value)
+        Assert.Equal("1_00_9", s.LokalenGrid("NrCol", 8).Value)
+        Assert.Equal("VTR", s.LokalenGrid("DescriptionCol", 8).Value)
+        Assert.Equal("1_01_8", s.LokalenGrid("NrCol", 16).Value)
+    End Sub
+
+    <Fact>
     Public Sub TestBlockedBlocksADayInsideAHolidayNotTheDayAfter()
         Dim Saved As DataTable = Variables.HolydayTable
         Variables.HolydayTable = New DataTable

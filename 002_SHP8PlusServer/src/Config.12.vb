@@ -192,9 +192,9 @@ Partial Public Class Config
 
         Try
             If StartupFlag Then Exit Sub
-            ' One row is added per VTR entry. Below 121 only the first VTR row (1-01-9) can be
-            ' reached, and from 121 on the second one (2-01-9) can be too. For example, MaxAB 8
-            ' gives 9 rows: 1-01-1 to 1-01-8 plus 1-01-9 "VTR".
+            ' One row is added per VTR entry. Below 121 only the first VTR row (1_00_9) can be
+            ' reached, and from 121 on the second one (2_00_9) can be too. For example, MaxAB 8
+            ' gives 9 rows: 1_00_1 to 1_00_8 plus 1_00_9 "VTR", numbered as Config_Load does.
             If Val(MaxAB.Text) < 121 Then
                 LokalenGrid.RowCount = Val(MaxAB.Text) + 1
             Else
@@ -202,20 +202,20 @@ Partial Public Class Config
             End If
             i = 0
             For m = 1 To 2
-                For j = 1 To 15
+                For j = 0 To 14
                     For k = 1 To 8
                         ' Leaves all three loops as soon as every row is filled. Any exception
                         ' from writing past the last row is swallowed by the empty Catch.
                         If i = LokalenGrid.RowCount Then Exit Try
-                        LokalenGrid.Item("NrCol", i).Value = m.ToString + "-" + Format(Val(j), "00") + "-" + k.ToString
+                        LokalenGrid.Item("NrCol", i).Value = m.ToString + "_" + Format(Val(j), "00") + "_" + k.ToString
                         i = i + 1
-                        If m = 1 And j = 1 And k = 8 Then
-                            LokalenGrid.Item("NrCol", i).Value = m.ToString + "-" + Format(Val(j), "00") + "-" + (k + 1).ToString
+                        If m = 1 And j = 0 And k = 8 Then
+                            LokalenGrid.Item("NrCol", i).Value = m.ToString + "_" + Format(Val(j), "00") + "_" + (k + 1).ToString
                             LokalenGrid.Item("DescriptionCol", i).Value = "VTR"
                             i = i + 1
                         End If
-                        If m = 2 And j = 1 And k = 8 Then
-                            LokalenGrid.Item("NrCol", i).Value = m.ToString + "-" + Format(Val(j), "00") + "-" + (k + 1).ToString
+                        If m = 2 And j = 0 And k = 8 Then
+                            LokalenGrid.Item("NrCol", i).Value = m.ToString + "_" + Format(Val(j), "00") + "_" + (k + 1).ToString
                             LokalenGrid.Item("DescriptionCol", i).Value = "VTR"
                             i = i + 1
                         End If
