@@ -388,7 +388,7 @@ Partial Public Class Config
                                         CallOn = True
                                         MicCall = 3
                                         If Me.VoorToonActive.Checked = True Then
-                                            If Me.NetwerkRadio.Checked = True Then SendToInt1("BLINKLED1")
+                                            If Me.NetwerkRadio.Checked = True Then SendToInt2("BLINKLED1")
                                             If Me.SerieleRadio.Checked = True Then Me.MicLedTimer.Enabled = True
                                         End If
                                         ' A pending input announcement takes precedence over the
