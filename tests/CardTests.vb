@@ -51,10 +51,12 @@ Public Class CardTests
     Public Sub CommandsSendTheirFramesWithXorChecksum()
         Using k1 As New Listener, k2 As New Listener, f As Config = Server(k1, k2)
             f.SendSatReq1()
+            f.SendSatReq2()
             f.SendGetInputs1()
             f.SendReset1()
             f.SendStatus1("100000000000000")
             Assert.True(k1.Got("I0400010D0008O"))
+            Assert.True(k2.Got("I0400010D0008O"))
             Assert.True(k1.Got("I040001010004O"))
             Assert.True(k1.Got("I0200FEFCO"))
             Assert.EndsWith("      Config fout reset int. 1" & vbNewLine, File.ReadAllText(Variables.DataDir & "Log.txt"))
@@ -62,6 +64,7 @@ Public Class CardTests
 
             ' A contact type changed on interface 2 re-reads interface 2's inputs.
             Variables.StartupFlag = False
+            f.Int1InputsGrid.RowCount = 8
             f.Int2InputsGrid.RowCount = 8
             f.Int2InputsGrid.Item("Int2ContactType", 0).Value = "NC"
             Variables.StartupFlag = True
@@ -96,10 +99,11 @@ Public Class CardTests
     End Sub
 
     <Fact>
-    Public Sub InputFramesStartMuziekLestijdAndOntruiming()
+    Public Sub InputFramesStartMuziekLestijdBHVAndOntruiming()
         Using k1 As New Listener, k2 As New Listener, f As Config = Server(k1, k2)
             Lokaal(f, "1_00_2", "Input1")
             Lokaal(f, "1_00_3", "LT2")
+            Lokaal(f, "1_00_4", "Input3")
             Lokaal(f, "1_00_1", "Input9")
             f.SoundsGrid.RowCount = 8
             f.SoundsGrid.Item("SoundsCombo", 1).Value = "Toon 2"
@@ -110,8 +114,19 @@ Public Class CardTests
             f.Int1InputsGrid.Item("Int1InputFunction", 0).Value = "Muziek"
             f.Int1InputsGrid.Item("Int1InputActive", 1).Value = True
             f.Int1InputsGrid.Item("Int1InputFunction", 1).Value = "Lestijd 2"
+            f.Int1InputsGrid.Item("Int1InputActive", 2).Value = True
+            f.Int1InputsGrid.Item("Int1InputFunction", 2).Value = "BHV 1"
+            f.OtherSoundCombo.Items.AddRange({"Toon 1", "Toon 2"})
+            f.OtherSoundsGrid.RowCount = 1
+            f.OtherSoundsGrid.Item("OtherSoundDescription", 0).Value = "BHV 1"
+            f.OtherSoundsGrid.Item("OtherSoundCombo", 0).Value = "Toon 2"
+            f.OtherSoundsGrid.Item("OtherSoundVolume", 0).Value = 0.5
             f.Int2InputsGrid.Item("Int2InputActive", 0).Value = True
             f.Int2InputsGrid.Item("Int2InputFunction", 0).Value = "Ontruiming"
+            ' Input 9 is made NC in the grid: an open contact is active.
+            Variables.StartupFlag = False
+            f.Int2InputsGrid.Item("Int2ContactType", 0).Value = "NC"
+            Variables.StartupFlag = True
 
             ' Interface 1, input 1 on: music in the rooms of Input1.
             Variables.Ser1Queue.Enqueue("I0600010100010007O")
@@ -131,8 +146,17 @@ Public Class CardTests
                 Threading.Thread.Sleep(20)
             End While
 
-            ' Interface 2, input 1 (input 9) on: evacuation in the rooms of Input9.
-            Variables.Ser2Queue.Enqueue("I0600010100010007O")
+            ' Input 3 on as well: BHV 1 in the rooms of Input3, and its sound on both cards.
+            Variables.Ser1Queue.Enqueue("I0600010100070001O")
+            Dialogs.Raise(f, "SerialTimer_Tick")
+            Assert.True(Variables.BHVAlarmOn)
+            Assert.True(k1.Got("I0600030A00080007O"))
+            Assert.True(k1.Got("S0010502"))
+            Assert.True(k2.Got("S0010502"))
+            Variables.BHVAlarmOn = False
+
+            ' Interface 2, input 1 (input 9) open: evacuation in the rooms of Input9.
+            Variables.Ser2Queue.Enqueue("I0600010100000006O")
             Dialogs.Raise(f, "SerialTimer2_Tick")
             Assert.True(Variables.AlarmOn)
             Assert.True(k1.Got("I0600030A0001000EO"))

@@ -40,7 +40,7 @@ Public Class DataFilesTests
     End Sub
 
     <Fact>
-    Public Sub GroupsUsersAndInputsLoadIntoTheirGridsAndMasks()
+    Public Sub ConfigGroupsUsersAndInputsLoadIntoTheirGridsAndMasks()
         Dim s As Config = Server()
         s.GrpDescrpGrid.RowCount = 15
         s.UserGrid.RowCount = 5
@@ -66,11 +66,20 @@ Public Class DataFilesTests
             Next
         Next
         WriteDat("Inputs.Dat", Inp)
+        ' Config.Dat up to its RS232 table: eight timetables, then two ports.
+        Dim Cfg As New List(Of Object) From {8}
+        For r As Integer = 1 To 8
+            Cfg.AddRange({True, "Lestijd " & r})
+        Next
+        Cfg.AddRange({2, True, "Kaart " & Chr(129) & "hal" & Chr(129), "", False, "", ""})
+        WriteDat("Config.Dat", Cfg)
 
+        s.LoadConfig()
         s.LoadGroups()
         s.LoadUsers()
         s.LoadInputs()
 
+        Assert.Equal("Kaart ""hal""", s.RS232Grid("RS232Discryption", 0).Value)
         Assert.Equal("Groep 15", s.GrpDescrpGrid("GrpDescr", 14).Value)
         Assert.True(s.GrpDescrpGrid("GroupSelected", 2).Value)
         Assert.False(s.GrpDescrpGrid("GroupSelected", 3).Value)

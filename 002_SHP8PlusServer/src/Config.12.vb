@@ -452,7 +452,7 @@ Partial Public Class Config
     ' ----------------------------------------------------------------------------
     Private Sub Int1InputsGrid_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Int1InputsGrid.CellValueChanged
         If StartupFlag Then Exit Sub
-        If Int1InputsGrid.Columns(e.ColumnIndex).Name = "Int1ContactType" Then SendGetInputs1()
+        If Int1InputsGrid.Columns(e.ColumnIndex).Name = "Int1ContactType" Then SetNO_NC_Masks() : SendGetInputs1()
         ' Unchecking an input's Active box switches off the function assigned to it. The input
         ' number passed on is the row index plus one.
         If Int1InputsGrid.Columns(e.ColumnIndex).Name = "Int1InputActive" Then
@@ -469,7 +469,7 @@ Partial Public Class Config
     ' ----------------------------------------------------------------------------
     Private Sub Int2InputsGrid_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Int2InputsGrid.CellValueChanged
         If StartupFlag Then Exit Sub
-        If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int2ContactType" Then SendGetInputs2()
+        If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int2ContactType" Then SetNO_NC_Masks() : SendGetInputs2()
         If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int2InputActive" Then
 
             If Int2InputsGrid.Item("Int2InputActive", e.RowIndex).Value = False Then

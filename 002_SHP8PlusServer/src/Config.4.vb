@@ -107,7 +107,7 @@ Partial Public Class Config
                     ' Grid rows are zero-based, so input 1 is row 0. Every sound row whose
                     ' description matches the input's function starts looped playback. This only
                     ' happens in serial mode; in network mode the PC plays nothing.
-                    If (Int1InputsGrid.Item("Int1InputFunction", Input - 1).Value = OtherSoundsGrid.Item("OtherSounddescription", i).Value) Then
+                    If (Int1InputsGrid.Item("Int1InputFunction", Input - 1).Value = OtherSoundsGrid.Item("OtherSoundDescription", i).Value) Then
                         If (SerieleRadio.Checked) Then
                             ' The volume comes from the percentage column as a fraction, so 0.75
                             ' means 75 percent.
@@ -119,7 +119,7 @@ Partial Public Class Config
                 Next
             Else
                 For i As Integer = 0 To OtherSoundsGrid.RowCount - 1
-                    If (Int2InputsGrid.Item("Int2InputFunction", Input - 1).Value = OtherSoundsGrid.Item("OtherSounddescription", i).Value) Then
+                    If (Int2InputsGrid.Item("Int2InputFunction", Input - 1).Value = OtherSoundsGrid.Item("OtherSoundDescription", i).Value) Then
                         If (SerieleRadio.Checked) Then
                             Dim volume As Single = OtherSoundsGrid.Item("OtherSoundVolume", i).Value
                             PlayaudioLoopFile = Application.StartupPath & "\Geluiden\" + OtherSoundsGrid.Item("OtherSoundCombo", i).Value + ".mp3"
@@ -206,7 +206,7 @@ Partial Public Class Config
 
             If Input < 9 Then
                 For i As Integer = 0 To OtherSoundsGrid.RowCount - 1
-                    If (Int1InputsGrid.Item("Int1InputFunction", Input - 1).Value = OtherSoundsGrid.Item("OtherSounddescription", i).Value) Then
+                    If (Int1InputsGrid.Item("Int1InputFunction", Input - 1).Value = OtherSoundsGrid.Item("OtherSoundDescription", i).Value) Then
                         If (SerieleRadio.Checked) Then
                             Dim volume As Single = OtherSoundsGrid.Item("OtherSoundVolume", i).Value
                             PlayaudioLoopFile = Application.StartupPath & "\Geluiden\" + OtherSoundsGrid.Item("OtherSoundCombo", i).Value + ".mp3"
@@ -218,7 +218,7 @@ Partial Public Class Config
                 For i As Integer = 0 To OtherSoundsGrid.RowCount - 1
                     ' This input was not renumbered, so 9 is subtracted to reach a zero-based row:
                     ' input 9 maps to row 0 of the interface 2 grid.
-                    If (Int2InputsGrid.Item("Int2InputFunction", Input - 9).Value = OtherSoundsGrid.Item("OtherSounddescription", i).Value) Then
+                    If (Int2InputsGrid.Item("Int2InputFunction", Input - 9).Value = OtherSoundsGrid.Item("OtherSoundDescription", i).Value) Then
                         If (SerieleRadio.Checked) Then
                             PlayaudioLoopFile = Application.StartupPath & "\Geluiden\" + OtherSoundsGrid.Item("OtherSoundCombo", i).Value + ".mp3"
                             Dim volume As Single = OtherSoundsGrid.Item("OtherSoundVolume", i).Value
@@ -324,7 +324,7 @@ Partial Public Class Config
 
                 For i As Integer = 0 To OtherSoundsGrid.RowCount - 1
                     If Input < 9 Then
-                        If (Int1InputsGrid.Item("Int1InputFunction", Input - 1).Value = OtherSoundsGrid.Item("OtherSounddescription", i).Value) Then
+                        If (Int1InputsGrid.Item("Int1InputFunction", Input - 1).Value = OtherSoundsGrid.Item("OtherSoundDescription", i).Value) Then
                             ' An error while handling one sound row ends only that row, and the
                             ' loop goes on with the next row.
                             Try
@@ -364,7 +364,7 @@ Partial Public Class Config
                             End Try
                         End If
                     Else
-                        If (Int2InputsGrid.Item("Int2InputFunction", Input - 9).Value = OtherSoundsGrid.Item("OtherSounddescription", i).Value) Then
+                        If (Int2InputsGrid.Item("Int2InputFunction", Input - 9).Value = OtherSoundsGrid.Item("OtherSoundDescription", i).Value) Then
                             Try
                                 If (SerieleRadio.Checked) Then
                                     SendToInt1(AudioIntPC)

@@ -54,7 +54,7 @@ Partial Class Config
                     Else : Temp = "True" : End If
                     RS232Grid("RS232Active", a).Value = CBool(Temp)
                     Input(configFile, Temp)
-                    Temp = Replace(Temp, """", Chr(129))
+                    Temp = Replace(Temp, Chr(129), """")
                     RS232Grid("RS232Discryption", a).Value = Temp
                     Input(configFile, Temp)
 
@@ -432,8 +432,7 @@ Partial Class Config
     End Sub
 
     ''' <summary>
-    ''' Loads both input grids and builds the NO/NC masks from their contact types: position n is "1"
-    ''' when input n is NC (inverted), position 9 has no row and stays "0".
+    ''' Loads both input grids and builds the NO/NC masks from their contact types.
     ''' </summary>
     Public Sub LoadInputs()
         ' As in LoadConfig, StartupFlag keeps the grids' CellValueChanged handlers from switching
@@ -441,6 +440,17 @@ Partial Class Config
         Dim StartupFlagOld As Boolean = StartupFlag
         StartupFlag = True
         LoadGridFile("Inputs.Dat", True, Int1InputsGrid, Int2InputsGrid)
+        SetNO_NC_Masks()
+        StartupFlag = StartupFlagOld
+        ' A reload asks the cards for their inputs again, as a contact type change in the grid does.
+        If Not StartupFlag Then SendGetInputs1() : SendGetInputs2()
+    End Sub
+
+    ''' <summary>
+    ''' Builds the NO/NC masks from the input grids' contact types: position n is "1" when input n
+    ''' is NC (inverted), position 9 has no row and stays "0".
+    ''' </summary>
+    Public Sub SetNO_NC_Masks()
         InputsInt1_NO_NC_Mask = ""
         InputsInt2_NO_NC_Mask = ""
         For a As Integer = 0 To 7
@@ -449,9 +459,6 @@ Partial Class Config
         Next
         InputsInt1_NO_NC_Mask &= "0"
         InputsInt2_NO_NC_Mask &= "0"
-        StartupFlag = StartupFlagOld
-        ' A reload asks the cards for their inputs again, as a contact type change in the grid does.
-        If Not StartupFlag Then SendGetInputs1() : SendGetInputs2()
     End Sub
 
     ''' <summary>

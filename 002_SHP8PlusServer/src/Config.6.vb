@@ -508,7 +508,6 @@ OpnieuwEvent:
     ''' </summary>
     Public Sub SendSatReq1()
         If DemoMode Then Exit Sub
-        ' The guard of SendGetDCF: SendSatReq2's lets no request out in network mode.
         If SerialPort1.IsOpen = False And SerieleRadio.Checked = True Then Exit Sub
         Try
             Dim BCC1 As Byte = 0
@@ -530,9 +529,8 @@ OpnieuwEvent:
     ''' </summary>
     Public Sub SendSatReq2()
         If DemoMode Then Exit Sub
-        ' Stops only when the port is closed and the network link is selected. With the serial
-        ' link chosen it sends even with the port closed.
-        If Not SerialPort2.IsOpen And NetwerkRadio.Checked Then
+        ' Stops only when the serial link is selected and its port is closed.
+        If SerialPort2.IsOpen = False And SerieleRadio.Checked = True Then
             Exit Sub
         End If
         Try
