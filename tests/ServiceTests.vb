@@ -4,7 +4,7 @@ Imports StApp
 
 ''' <summary>
 ''' The server's Windows service through the stand-ins (stubs/ServiceTools, ServiceProcess, WMI):
-''' StApp's OK registers it, StApp's start stops and removes it, the server sees whether it runs.
+''' StApp's OK registers and starts it, StApp's start stops and removes it, the server sees whether it runs.
 ''' The service key is left to ServiceEx, sc and net, and read through WMI's Win32_Service: Mono keeps
 ''' the registry keys a process has used in memory, while those commands change them from outside.
 ''' </summary>
@@ -49,24 +49,65 @@ Public Class ServiceTests
     End Function
 
     <Fact>
-    Public Sub OKWritesTheSettingsAndRegistersTheService()
-        Dim DataDir As String = Dialogs.TempDir()
+    Public Sub OKWritesTheSettingsAndRegistersAndStartsTheServer()
+        ' A fresh installation: none of the settings are on disk, where the server reads them.
+        Using Key As RegistryKey = Registry.ClassesRoot.CreateSubKey("SHP8Plus\Registration")
+            For Each Name As String In {"DATADIR", "SERVERDATA", "INTERFACE_TYPE"}
+                Key.DeleteValue(Name, False)
+            Next
+            Key.Flush()
+        End Using
+        Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\install_VCX", False)
         Dim f As New MainAutoRun
         Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(f, "MainAutoRun_Load"))
-        f.DirTb.Text = DataDir
-        f.DataServerPort.Text = "43001"
-        f.RadioNetwerk.Checked = True
-        f.AutoStart.Checked = False
-        f.SoftwareActivated = True
-        Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(f, "OKButton_Click"))
-        Assert.Empty(Dialogs.Messages)
-        Assert.Equal(DataDir, Registry.GetValue(RegKey, "DATADIR", Nothing))
-        Assert.Equal(f.MyIPCombo.Text & ":43001", Registry.GetValue(RegKey, "SERVERDATA", Nothing))
-        Assert.Equal("NETWERK", Registry.GetValue(RegKey, "INTERFACE_TYPE", Nothing))
-        Assert.True(File.Exists(Path.Combine(DataDir, "Clients.Dat")))
-        Assert.Contains("StartNow=false", File.ReadAllText(Path.Combine(Bin, "SHP8PlusServer.ini")))
-        Assert.True(Eventually(Function() Registered()?("Description") IsNot Nothing))
-        Assert.Equal(Bin & "\SHP8PlusServer.exe", Registered()("PathName"))
+        ' The data folder is chosen with NewDir, whose tree reaches the folders under the home folder;
+        ' the files it holds are backed up on OK.
+        Dim DataDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), Path.GetRandomFileName())
+        Directory.CreateDirectory(DataDir)
+        Try
+            File.WriteAllText(Path.Combine(DataDir, "Lestijden.Dat"), "")
+            Dialogs.Answering(Function(d)
+                                  Dim Tree As TreeView = Dialogs.All(Of TreeView)(d).FirstOrDefault()
+                                  If Tree Is Nothing Then Return False
+                                  CallByName(Tree, "SelectedPath", CallType.Let, DataDir)
+                                  Return Dialogs.Click(d, "OK")
+                              End Function, Sub() Dialogs.Raise(f, "NewDir_Click"))
+            Assert.Equal(DataDir, f.DirTb.Text)
+            f.LastBackupDir = DataDir & "\"
+            Dim Port As Integer = New Random().Next(43100, 43900)
+            f.DataServerPort.Text = Port.ToString
+            ' The server and its client on this machine's loopback address.
+            f.MyIPCombo.SelectedIndex = f.MyIPCombo.Items.Add("127.0.0.1")
+            f.ClientGrid.Item("CLIPAdres", 0).Value = "127.0.0.1"
+            f.RadioNetwerk.Checked = True
+            f.SoftwareActivated = True
+            Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(f, "OKButton_Click"))
+            Assert.Empty(Dialogs.Messages)
+            Assert.Equal(DataDir, Registry.GetValue(RegKey, "DATADIR", Nothing))
+            Assert.Equal("127.0.0.1:" & Port, Registry.GetValue(RegKey, "SERVERDATA", Nothing))
+            Assert.Equal("NETWERK", Registry.GetValue(RegKey, "INTERFACE_TYPE", Nothing))
+            Assert.True(File.Exists(Path.Combine(DataDir, "Clients.Dat")))
+            Assert.Single(Directory.GetFiles(DataDir, "*.bck"))
+            Assert.Equal(Bin & "\VCProX.ocx", Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\install_VCX\VCProX.ocx", "Path", Nothing))
+            Assert.Contains("StartNow=true", File.ReadAllText(Path.Combine(Bin, "SHP8PlusServer.ini")))
+            Assert.True(Eventually(Function() Registered()?("Description") IsNot Nothing))
+            Assert.Equal(Bin & "\SHP8PlusServer.exe", Registered()("PathName"))
+
+            ' "direct starten": the server starts under its service, loads the data folder and listens.
+            Dim Log As String = Path.Combine(DataDir, "Log.txt")
+            Dim Until As Date = Now.AddSeconds(90)
+            While Not (File.Exists(Log) AndAlso File.ReadAllText(Log).Contains("Services gestart")) And Now < Until
+                Threading.Thread.Sleep(250)
+            End While
+            Assert.Contains("Services gestart", File.ReadAllText(Log))
+            Using Client As New Net.Sockets.TcpClient
+                Client.Connect("127.0.0.1", Port)
+                Assert.True(Client.Connected)
+            End Using
+        Finally
+            Dispose()
+            Directory.Delete(DataDir, True)
+        End Try
     End Sub
 
     <Fact>

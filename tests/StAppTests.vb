@@ -11,36 +11,47 @@ Public Class StAppTests
     End Function
 
     <Fact>
-    Public Sub BackupThenRestoreRoundTripsTheNineSections()
-        Dim Names() As String = {"ABData2", "Clients", "Config", "Inputs", "Lestijden", "GrpData", "Lokaal", "Users", "AudioStreaming"}
+    Public Sub BackupThenRestoreRoundTripsTheSectionsAndTheClients()
+        ' A folder without AudioStreaming.Dat, the last section.
+        Dim Names() As String = {"ABData2", "Clients", "Config", "Inputs", "Lestijden", "GrpData", "Lokaal", "Users"}
         Dim Source As String = Dialogs.TempDir(), Target As String = Dialogs.TempDir()
         Dim f As MainAutoRun = Loaded(StApp.My.MyProject.Forms.MainAutoRun, Source)
         For Each n As String In Names
             File.WriteAllText(Path.Combine(Source, n & ".Dat"), String.Join(",", Enumerable.Repeat(n, 3)))
         Next
+        f.ClientGrid.Item("CLIPAdres", 1).Value = "127.0.0.5"
+        f.SaveClients()
         f.LastBackupDir = Source & "\"
         Assert.True(f.Backup(True, False))
         Dim Bck As String = Directory.GetFiles(Source, "*.bck").Single()
 
+        ' The restore ends in OK, which saves the grid's clients: the grid holds others until then.
+        f.ClientGrid.Item("CLIPAdres", 1).Value = "127.0.0.6"
         f.DirTb.Text = Target
+        f.SoftwareActivated = True
+        f.RadioNetwerk.Checked = True
+        f.AutoStart.Checked = False
         Dim Shown As New List(Of String)
-        Dialogs.Answering(Function(d)
-                              If d.Text = "Open" Then
-                                  Dialogs.All(Of ComboBox)(d).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.Text = "").Text = Bck
-                                  Return Dialogs.Click(d, "Open")
-                              ElseIf TypeOf d Is RestoreConfig Then
-                                  Shown.AddRange(Dialogs.All(Of CheckBox)(d).Where(Function(c) c.Visible And c.Checked).Select(Function(c) c.Name))
-                                  Return Dialogs.Click(d, "OK")
-                              End If
-                              Return Dialogs.Reply(d, "No")
-                          End Function, Sub() f.Restore())
+        Using New ServiceTests
+            Dialogs.Answering(Function(d)
+                                  If d.Text = "Open" Then
+                                      Dialogs.All(Of ComboBox)(d).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.Text = "").Text = Bck
+                                      Return Dialogs.Click(d, "Open")
+                                  ElseIf TypeOf d Is RestoreConfig Then
+                                      Shown.AddRange(Dialogs.All(Of CheckBox)(d).Where(Function(c) c.Visible And c.Checked).Select(Function(c) c.Name))
+                                      Return Dialogs.Click(d, "OK")
+                                  End If
+                                  Return Dialogs.Reply(d, "No")
+                              End Function, Sub() f.Restore())
+        End Using
 
-        Assert.Equal(9, Shown.Count)
+        Assert.Equal(8, Shown.Count)
         ' Under 12500 items the rooms section comes back as ABData.Dat.
         Assert.Equal(File.ReadAllText(Path.Combine(Source, "ABData2.Dat")), File.ReadAllText(Path.Combine(Target, "ABData.Dat")))
         For Each n As String In Names.Skip(1)
             Assert.Equal(File.ReadAllText(Path.Combine(Source, n & ".Dat")), File.ReadAllText(Path.Combine(Target, n & ".Dat")))
         Next
+        Assert.False(File.Exists(Path.Combine(Target, "AudioStreaming.Dat")))
     End Sub
 
     <Fact>

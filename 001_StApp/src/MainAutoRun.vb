@@ -465,7 +465,7 @@ Public Class MainAutoRun
     ''' <summary>
     ''' Returns the start offset of each section: 0, then the index just after each separator. For
     ''' "AA", then the 4 separator bytes, then "B", the offsets are 0 and 6. A separator counts only
-    ''' if it starts before the last 8 bytes, so the separator at the very end of a backup is not
+    ''' if it starts before the last 4 bytes, so the separator at the very end of a backup is not
     ''' recorded. Data that itself contains this byte run is split there too.
     ''' </summary>
     Public Function SplitArray(ByRef Source() As Byte, ByRef Separator() As Byte) As Array
@@ -479,7 +479,7 @@ Public Class MainAutoRun
         Do
             For i = i To Source.Length - 1
                 If Separator(CurrentSeparatorElement) = Source(i) Then
-                    If FoundIndex = -1 And i < Source.Length - 8 Then FoundIndex = i
+                    If FoundIndex = -1 And i < Source.Length - Separator.Length Then FoundIndex = i
                     CurrentSeparatorElement += 1
                     If CurrentSeparatorElement = Separator.Length Then Exit For
                 Else
@@ -761,6 +761,8 @@ Public Class MainAutoRun
             If (LokaalData.Length > 0 And RestoreConfig.LocalCheck.Checked = True) Then My.Computer.FileSystem.WriteAllBytes(DirTb.Text + "\Lokaal.Dat", LokaalData, False)
             If (UsersData.Length > 0 And RestoreConfig.UsersCheck.Checked = True) Then My.Computer.FileSystem.WriteAllBytes(DirTb.Text + "\Users.Dat", UsersData, False)
             If (AudioStreamingData.Length > 0 And RestoreConfig.AudioStreamingCheck.Checked = True) Then My.Computer.FileSystem.WriteAllBytes(DirTb.Text + "\AudioStreaming.Dat", AudioStreamingData, False)
+            ' OK saves the client grid, so it must hold the restored clients first.
+            If (ClientsData.Length > 0 And RestoreConfig.ClientsCheck.Checked = True) Then LoadClients()
             ' This runs the full save and install path and closes the form. If its validation
             ' stops early, the restored files are on disk but the form stays open.
             OKButton_Click(Nothing, Nothing)
@@ -1229,12 +1231,12 @@ aa:         'gebruiker moet geregistreerd worden
             DirTb.SelectionLength = 0
         End If
         If OldDir = DirTb.Text Then Exit Sub
-        ReDim DirItems(My.Computer.FileSystem.GetFiles(DirTb.Text, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.dat").Count)
-        For Each foundFile As String In My.Computer.FileSystem.GetFiles(DirTb.Text, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.dat")
+        ReDim DirItems(My.Computer.FileSystem.GetFiles(DirTb.Text, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.Dat").Count)
+        For Each foundFile As String In My.Computer.FileSystem.GetFiles(DirTb.Text, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.Dat")
             DirItems(Index) = foundFile
             Index = Index + 1
         Next
-        ' A chosen folder that already holds .dat files triggers a backup on OK.
+        ' A chosen folder that already holds .Dat files triggers a backup on OK.
         If Index > 0 Then MakeBackup = True
 
     End Sub
@@ -1316,7 +1318,7 @@ aa:         'gebruiker moet geregistreerd worden
             proc.Verb = "runas" ' Run as administrator
         End If
         proc.FileName = ServerPath & "\install_VCX.exe"
-        proc.Arguments = ServerPath & Chr(34) & "VCProX.ocx" & Chr(34) & "  " & Chr(34) & "/i:Sample Licensee / Sample Company|YOUR-VCPROX-LICENSE-KEY" & Chr(34) & "  /q"
+        proc.Arguments = Chr(34) & ServerPath & "\VCProX.ocx" & Chr(34) & "  " & Chr(34) & "/i:Sample Licensee / Sample Company|YOUR-VCPROX-LICENSE-KEY" & Chr(34) & "  /q"
 
         proc.WindowStyle = ProcessWindowStyle.Normal
         proc.UseShellExecute = True

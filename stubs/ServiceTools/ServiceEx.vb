@@ -47,9 +47,11 @@ Module ServiceEx
 
     ''' <summary>Starts the program as the service manager would: detached from the caller, under mono,
     ''' in its own folder, without console, with the settings the installation runs under. Without
-    ''' desktop (desktop = false) it gets a display of its own, as a service has no user's desktop.</summary>
+    ''' desktop (desktop = false) it gets a display of its own, as a service has no user's desktop.
+    ''' Windows' service manager sees the caller's registry changes at once, while Mono writes them to
+    ''' disk 3 seconds after the first change: the program starts 4 seconds after this command.</summary>
     Private Sub StartProgram(ByVal program As String, ByVal desktop As Boolean)
-        Dim psi As New ProcessStartInfo("/bin/sh", "-c 'exec setsid " & If(desktop, "", "xvfb-run -a ") & "mono ""$0"" </dev/null >/dev/null 2>&1 &' '" & Services.UnixPath(program).Replace("'", "'\''") & "'")
+        Dim psi As New ProcessStartInfo("/bin/sh", "-c '(sleep 4; exec setsid " & If(desktop, "", "xvfb-run -a ") & "mono ""$0"") </dev/null >/dev/null 2>&1 &' '" & Services.UnixPath(program).Replace("'", "'\''") & "'")
         psi.UseShellExecute = False
         psi.WorkingDirectory = Path.GetDirectoryName(Services.UnixPath(program))
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
