@@ -10,14 +10,15 @@ Public Class CardTests
         Variables.DataDir = Dialogs.TempDir() & "/"
         Variables.Int1Active = True
         Variables.Int2Active = True
-        ' No job runs, no frame waits, all inputs are NO and none was seen yet.
+        ' No job runs, no frame waits, all inputs are NO: interface 1's were seen open, interface 2's not yet.
         Variables.AlarmOn = False : Variables.CalAlarmOn = False : Variables.StilAlarmOn = False : Variables.BHVAlarmOn = False
         Variables.CallOn = False : Variables.MusicOn = False : Variables.LTOn = False
         Variables.Ser1Queue.Clear() : Variables.Ser2Queue.Clear()
-        Variables.InputMask = "" : Variables.InputMask2 = ""
+        Variables.InputMask = New String("0"c, 16) : Variables.InputMask2 = ""
         Variables.InputsInt1_NO_NC_Mask = "000000000" : Variables.InputsInt2_NO_NC_Mask = "000000000"
         Variables.ClientActiveTimer(0) = 30
         PlayMP3.InitializeBackgroundWorker()   ' as Config_Load does
+        PlayMP3_2.InitializeBackgroundWorker_2()
         Dim f As New Config
         f.NetwerkRadio.Checked = True
         f.ClientGrid.RowCount = 4
@@ -67,8 +68,15 @@ Public Class CardTests
             f.Int1InputsGrid.RowCount = 8
             f.Int2InputsGrid.RowCount = 8
             f.Int2InputsGrid.Item("Int2ContactType", 0).Value = "NC"
+            ' A slave ticked and unticked again shows the master's rooms only.
+            Lokaal(f, "1_00_1", "Input1")
+            Lokaal(f, "1_01_1", "Input1")
+            f.CheckBoxInt1_01.Checked = True
+            f.CheckBoxInt1_01.Checked = False
             Variables.StartupFlag = True
             Assert.True(k2.Got("I040001010004O"))
+            Assert.Equal({"1_00_1"}, Variables.VisibleRows)
+            Assert.Equal({0}, Variables.VisibleRowIndex)
         End Using
     End Sub
 
@@ -153,7 +161,16 @@ Public Class CardTests
             Assert.True(k1.Got("I0600030A00080007O"))
             Assert.True(k1.Got("S0010502"))
             Assert.True(k2.Got("S0010502"))
-            Variables.BHVAlarmOn = False
+
+            ' Input 3 off again: the BHV alarm ends and both cards' audio goes off.
+            Dim m As String = Nothing
+            While k2.Messages.TryDequeue(m)
+            End While
+            Variables.Ser1Queue.Enqueue("I0600010100030005O")
+            Dialogs.Raise(f, "SerialTimer_Tick")
+            Assert.False(Variables.BHVAlarmOn)
+            Assert.True(k1.Got("I0500030B00000DO"))
+            Assert.True(k2.Got("I0500030B00000DO"))
 
             ' Interface 2, input 1 (input 9) open: evacuation in the rooms of Input9.
             Variables.Ser2Queue.Enqueue("I0600010100000006O")
@@ -162,6 +179,28 @@ Public Class CardTests
             Assert.True(k1.Got("I0600030A0001000EO"))
             Variables.AlarmOn = False
             Variables.MusicOn = False
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BellSlotsEmptyAtEachMinuteAndWhileAnAlarmBlocksTheBells()
+        Using k1 As New Listener, k2 As New Listener, f As Config = Server(k1, k2)
+            ' An alarm blocks the bells: the eight slots 1-8 are emptied, none is kept for later.
+            Variables.AlarmOn = True
+            Variables.LTPlayList(8) = "Toon 1"
+            Dialogs.Raise(f, "LestijdenBackgroundWorker_DoWork", New ComponentModel.DoWorkEventArgs(Nothing))
+            Assert.Equal("", Variables.LTPlayList(8) & "")
+            Variables.AlarmOn = False
+
+            ' A new minute empties the slots before the groups whose time it is fill them again.
+            Variables.ComportCount = My.Computer.Ports.SerialPortNames.Count
+            Variables.SoundCardCount = f.CountSoundCards()
+            Variables.LTBlockedToday = False
+            Variables.MinuteChange = ""
+            f.LTTableGrid.RowCount = 8
+            Variables.LTPlayList(8) = "Toon 1"
+            Dialogs.Raise(f, "SecondTimer_Tick")
+            Assert.Equal("", Variables.LTPlayList(8) & "")
         End Using
     End Sub
 

@@ -103,6 +103,15 @@ Public Class NetworkTests
             Assert.Equal(System.Text.Encoding.Default.GetBytes(users), IO.File.ReadAllBytes(Variables.DataDir & "Users.Dat"))
             Assert.Equal("Jan de Vries", CStr(f.UserGrid.Item("FullName", 0).Value))
             Assert.Contains(Header("Users.Dat", f) & users, b.Messages)
+
+            ' Two changes in a row, with the timer on and due: the later one is kept.
+            Dim later As String = "5" & vbCrLf & "#TRUE#,""Piet Jansen"",""geheim""" & vbCrLf
+            Variables.NetwStringQueue.Enqueue("127.0.0.1" & Y & Y & Y & "Users.Dat" & Y & "127.0.0.1" & Y & a.Port & Y & users)
+            Variables.NetwStringQueue.Enqueue("127.0.0.1" & Y & Y & Y & "Users.Dat" & Y & "127.0.0.1" & Y & a.Port & Y & later)
+            Threading.Thread.Sleep(100)
+            Assert.True(Pump(f, Function() Variables.NetwStringQueue.Count = 0))
+            Assert.Equal("Piet Jansen", CStr(f.UserGrid.Item("FullName", 0).Value))
+            Assert.Equal(System.Text.Encoding.Default.GetBytes(later), IO.File.ReadAllBytes(Variables.DataDir & "Users.Dat"))
         End Using
     End Sub
 

@@ -85,6 +85,19 @@ Public Class StAppTests
         Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(f, "OKButton_Click"))
         Assert.Equal({"Er is een ongeldige client poort ingevoerd"}, Dialogs.Messages)
         Assert.False(f.OKPressed)
+
+        ' A port that is no number at all.
+        f.ClientGrid.Item("DataPort", 1).Value = "poort"
+        Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub() Dialogs.Raise(f, "OKButton_Click"))
+        Assert.Equal({"Er is een ongeldige client poort ingevoerd"}, Dialogs.Messages)
+        f.ClientGrid.Item("DataPort", 1).Value = "43000"
+        f.DataServerPort.Text = "poort"
+        Dialogs.Answering(Function(d) Dialogs.Reply(d, "OK"), Sub()
+                                                                  Dialogs.Raise(f, "DataServerPort_Leave")
+                                                                  Dialogs.Raise(f, "OKButton_Click")
+                                                              End Sub)
+        Assert.Equal({"Er is een ongeldige server poort ingevoerd", "Er is een ongeldige server poort ingevoerd"}, Dialogs.Messages)
+        Assert.False(f.OKPressed)
     End Sub
 
     <Fact>

@@ -829,10 +829,9 @@ Public Class MainAutoRun
     ''' <param name="Port"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function IsPortValid(ByVal Port As Integer)
-        ' The parameter is an Integer, so non-numeric text throws while converting at the call.
-        ' Both callers that pass text wrap the call in Try. Port 0 is accepted.
-        If Not IsNumeric(Trim(Str(Port))) Then Return False
+    Public Function IsPortValid(ByVal Port As String)
+        ' The port comes as text, so non-numeric text is refused here. Port 0 is accepted.
+        If Not IsNumeric(Trim(Port)) Then Return False
         If Port >= 0 And Port < 65536 Then
             Return True
         Else

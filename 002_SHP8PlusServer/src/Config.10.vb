@@ -160,25 +160,25 @@ Partial Public Class Config
         Dim PositieAfspeelVenster As Integer
 
         ' Each blocking state exits before any relay or audio command is sent, and clears the
-        ' first eight play list entries.
+        ' eight play list slots 1 to 8.
         If Variables.DemoMode = True Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 1, 8)
             Exit Sub
         End If
         If CalamiteitenBackgroundWorker.IsBusy = True Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 1, 8)
             Exit Sub
         End If
         If Variables.AlarmOn = True Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 1, 8)
             Exit Sub
         End If
         If Variables.BHVAlarmOn = True Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 1, 8)
             Exit Sub
         End If
         If Variables.StilAlarmOn = True Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 1, 8)
             Exit Sub
         End If
 

@@ -225,7 +225,7 @@ RowsFilled:
                 If My.Computer.Ports.SerialPortNames.Contains("COM" & Trim(Str(portcnt))) Then
                     For Each foundFile As Object In objWMIService.Get()
                         Dim mmt As String = foundFile("Caption")
-                        If InStr(mmt, "COM" & Trim(Str(portcnt)), CompareMethod.Text) > 0 Then
+                        If InStr(mmt, "(COM" & Trim(Str(portcnt)) & ")", CompareMethod.Text) > 0 Then
                             s(portcnt) = "COM" & portcnt.ToString & "    " & mmt
                         End If
                     Next

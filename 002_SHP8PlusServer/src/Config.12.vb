@@ -178,7 +178,9 @@ Partial Public Class Config
             ' Measures the text before the new key is applied, in 11 pt bold. Once it is wider
             ' than 120 pixels, printable keys are rejected, so the last accepted character can
             ' push it slightly past.
-            stringSize = TextRenderer.MeasureText(sender.Text, New System.Drawing.Font("Microsoft Sans Serif", 11, FontStyle.Bold))
+            Using MeasureFont As New System.Drawing.Font("Microsoft Sans Serif", 11, FontStyle.Bold)
+                stringSize = TextRenderer.MeasureText(sender.Text, MeasureFont)
+            End Using
 
             If stringSize.Width > 120 And Not e.KeyChar = Chr(8) Then e.Handled = True
         End If

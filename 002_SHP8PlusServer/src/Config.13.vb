@@ -140,6 +140,8 @@ Partial Public Class Config
                             ' over.
                             tmp = Mid(incomingdata, InStrRev(incomingdata, "O") + 1)
                         End If
+                        ' Bytes before the first frame start are dropped.
+                        incomingdata = Mid(incomingdata, InStr(incomingdata, "I"))
                         If Microsoft.VisualBasic.Left(incomingdata, 1) = "I" Then
                             lineArray = Split(incomingdata, "O")
                             ' The last element of the split is the text after the final "O", so it
@@ -152,6 +154,9 @@ Partial Public Class Config
                                 End If
 
                             Next
+                            ' Only the partial frame is kept; without complete frames the
+                            ' buffer waits for the next read as it is.
+                            incomingdata = tmp
                         Else
                             GoTo here
                         End If
@@ -159,7 +164,6 @@ Partial Public Class Config
 
                     End If
                 End If
-                incomingdata = tmp
                 Label33.Text = incomingdata
                 tmp = ""
             Catch ex As Exception
@@ -207,12 +211,12 @@ here:
                         If Microsoft.VisualBasic.Right(incomingdata, 1) <> "O" Then
                             tmp = Mid(incomingdata, InStrRev(incomingdata, "O") + 1)
                         End If
+                        incomingdata = Mid(incomingdata, InStr(incomingdata, "I"))
                         If Microsoft.VisualBasic.Left(incomingdata, 1) = "I" Then
                             lineArray = Split(incomingdata, "O")
                             For Index1 = 0 To lineArray.Length - 2
-                                ' When the buffer starts with "I0204", none of its frames are
-                                ' queued.
-                                If Not Microsoft.VisualBasic.Left(incomingdata, 5) = "I0204" Then
+                                ' Frames that start with "I0204" are not queued.
+                                If Not Microsoft.VisualBasic.Left(lineArray(Index1), 5) = "I0204" Then
                                     Variables.Ser2Queue.Enqueue((lineArray(Index1) & "O"))
                                     If CalcReceiveChecksum(lineArray(Index1) & "O") = False Then
                                         SendGetInputs2()
@@ -220,13 +224,13 @@ here:
                                 End If
 
                             Next
+                            incomingdata = tmp
                         Else
                             GoTo here
                         End If
                     Else
                     End If
                 End If
-                incomingdata = tmp
                 tmp = ""
             Catch ex As Exception
 

@@ -13,6 +13,9 @@ Partial Public Class Config
     Inherits System.Windows.Forms.Form
 
     Private Sub ReceiveTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReceiveTimer.Tick
+        ' The timer stays off while messages are handled, so Application.DoEvents below cannot run
+        ' the next tick inside this one; it is switched on again at the end.
+        ReceiveTimer.Enabled = False
 
         Do
         Try

@@ -280,7 +280,7 @@ Partial Public Class Config
         While intPosition > 0
 
             'Return the position of
-            intPosition = InStr(intPosition, vstrStringWithNulls, vbNullChar)
+            intPosition = InStr(intPosition, strTemp, vbNullChar)
 
             If intPosition > 0 Then
                 strTemp = Strings.Left(strTemp, intPosition - 1) & Strings.Right(strTemp, Len(strTemp) - intPosition)

@@ -406,8 +406,7 @@ Partial Public Class Config
 
                 SendBusy(False, "", "")
 
-                ' This waits one second between releasing the relays and switching interface 1
-                ' audio off.
+                ' This waits one second between releasing the relays and switching all audio off.
                 Dim d1 As Date = Now
                 Dim d2 As Date = d1.AddMilliseconds(1000)
                 While d2 > Now
@@ -415,6 +414,7 @@ Partial Public Class Config
                 End While
 
                 SendToInt1(AudioIntAllOff)
+                SendToInt2(AudioIntAllOff)
                 PlayerMP3Stop_2()
 
                 BHVAlarmOn = False

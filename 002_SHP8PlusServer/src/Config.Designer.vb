@@ -1375,7 +1375,7 @@ Partial Class Config
         'MaxLT
         '
         Me.MaxLT.FormattingEnabled = True
-        Me.MaxLT.Items.AddRange(New Object() {"0", "1", "2", "3", "4", "5", "6"})
+        Me.MaxLT.Items.AddRange(New Object() {"0", "1", "2", "3", "4", "5", "6", "7", "8"})
         Me.MaxLT.Location = New System.Drawing.Point(117, 79)
         Me.MaxLT.Name = "MaxLT"
         Me.MaxLT.Size = New System.Drawing.Size(52, 24)

@@ -21,9 +21,9 @@ Partial Public Class Config
             "SELECT * FROM Win32_SoundDevice")
             For Each device As System.Management.ManagementObject In searcher.Get()
                 ListBox1.Items.Add("Name - " & device.GetPropertyValue("Name").ToString())
-                ListBox1.Items.Add("Manufacturer - " & device.GetPropertyValue("Manufacturer").ToString())
+                ListBox1.Items.Add("Manufacturer - " & device.GetPropertyValue("Manufacturer"))
                 ListBox1.Items.Add("DeviceID - " & device.GetPropertyValue("DeviceID").ToString())
-                ListBox1.Items.Add("Status - " & device.GetPropertyValue("Status").ToString())
+                ListBox1.Items.Add("Status - " & device.GetPropertyValue("Status"))
                 ListBox1.Items.Add("---------------------------------------")
             Next
         End Using

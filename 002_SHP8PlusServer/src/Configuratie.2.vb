@@ -259,6 +259,7 @@ Partial Public Class Config
         If Not StartupFlag Then
 
             VisibleRows.Clear()
+            VisibleRowIndex.Clear()
             Dim RowGrp As Integer = 0
 
             If NetwerkRadio.Checked Then
@@ -407,6 +408,7 @@ Partial Public Class Config
         End While
 
         ConvertWav.WaitForExit()
+        ConvertWav.Dispose()
     End Sub
 
 End Class

@@ -375,7 +375,7 @@ Partial Public Class Config
                     n = DateAndTime.Weekday(Now(), FirstDayOfWeek.Sunday)
                     If n = 1 Then n = 7 Else n -= 1
 
-                    Array.Clear(LTPlayList, 0, 8)
+                    Array.Clear(LTPlayList, 1, 8)
                     For G As Integer = 1 To 8
                         If LTTableGrid.Item("LTTableActive", G - 1).Value = False Then
                             GoTo SkipLine
