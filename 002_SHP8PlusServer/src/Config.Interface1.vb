@@ -13,8 +13,7 @@ Partial Public Class Config
         SerialTimer.Enabled = False
         If Ser1Queue.Count = 0 Then GoTo OpnieuwEvent
         Dim ReceiveBuffer As String = ""
-        Dim InputStatusOld(9) As Boolean
-        Dim Alarm1 As String = ""
+        Dim InputActive(9) As Boolean
 
         Try
             'haal oude berichthen weg
@@ -27,9 +26,8 @@ Partial Public Class Config
                 If Mid(ReceiveBuffer, 9, 1) = "E" Then
                     'Input is een slave
                     'DCF is aanwezig
-                    Dim DCFTime As String = ReceiveBuffer
                     Try
-                        DCFTimeDate = DCFTimeConversion(DCFTime)
+                        DCFTimeDate = DCFTimeConversion(ReceiveBuffer)
                         ' And binds tighter than Or. So this syncs when the day has changed and
                         ' the minute equals SyncMinute, or whenever the label still reads "N/A".
                         ' With DCFActive off the label keeps "N/A", so every time message then
@@ -52,14 +50,13 @@ Partial Public Class Config
                     Try
 
                         'Get input status
-                        Dim SyncWord As String = ReceiveBuffer
                         ' Four hex bytes at 12, 14, 16 and 18 are joined last byte first. Example:
                         ' "11", "22", "33", "44" give &H44332211. Eight hex digits above 7FFFFFFF
                         ' come out negative.
-                        Dim StatusWord4 As String = Mid(SyncWord, 12, 2)
-                        Dim StatusWord3 As String = Mid(SyncWord, 14, 2)
-                        Dim StatusWord2 As String = Mid(SyncWord, 16, 2)
-                        Dim StatusWord1 As String = Mid(SyncWord, 18, 2)
+                        Dim StatusWord4 As String = Mid(ReceiveBuffer, 12, 2)
+                        Dim StatusWord3 As String = Mid(ReceiveBuffer, 14, 2)
+                        Dim StatusWord2 As String = Mid(ReceiveBuffer, 16, 2)
+                        Dim StatusWord1 As String = Mid(ReceiveBuffer, 18, 2)
                         Dim StatusWord As Integer = Convert.ToInt32(StatusWord1 & StatusWord2 & StatusWord3 & StatusWord4, 16)
                         Dim StatusWordBin As String = IntToBin(StatusWord)
                         StatusWordBin = StatusWordBin.PadLeft(32, "0")
@@ -139,12 +136,11 @@ Partial Public Class Config
                     Dim InputStatusNewLow As Integer
 
                     'Get input status
-                    Dim SyncWord As String = ReceiveBuffer
                     ' Two hex bytes at 12 and 14 are joined second byte first, then reversed so
                     ' position 1 is the lowest bit. Example: "03", "00" give 3, then
                     ' "0000000000000011", then "1100000000000000", so inputs 1 and 2 are set.
-                    Dim StatusWord2 As String = Mid(SyncWord, 12, 2)
-                    Dim StatusWord1 As String = Mid(SyncWord, 14, 2)
+                    Dim StatusWord2 As String = Mid(ReceiveBuffer, 12, 2)
+                    Dim StatusWord1 As String = Mid(ReceiveBuffer, 14, 2)
                     InputStatusNewLow = Convert.ToInt32(StatusWord1 & StatusWord2, 16)
                     InputWord = IntToBin(InputStatusNewLow)
                     InputWord = InputWord.PadLeft(16, "0")
@@ -171,21 +167,21 @@ Partial Public Class Config
                     'reset status timer
                     If StatusTimer1 > 0 Then StatusTimer1 = 20
 
-                    Label39.Text = InputWord.ToString
+                    Label39.Text = InputWord
                     For I As Integer = 1 To 9
-                        ' A "1" in InputsInt1_NO_NC_Mask inverts the input, so InputStatusOld(I)
+                        ' A "1" in InputsInt1_NO_NC_Mask inverts the input, so InputActive(I)
                         ' is the input bit Xor the mask bit. True means active.
                         If Mid(InputWord, I, 1) = "1" And Mid(InputsInt1_NO_NC_Mask, I, 1) = "0" Then
-                            InputStatusOld(I) = True
+                            InputActive(I) = True
                         End If
                         If Mid(InputWord, I, 1) = "1" And Mid(InputsInt1_NO_NC_Mask, I, 1) = "1" Then
-                            InputStatusOld(I) = False
+                            InputActive(I) = False
                         End If
                         If Mid(InputWord, I, 1) = "0" And Mid(InputsInt1_NO_NC_Mask, I, 1) = "0" Then
-                            InputStatusOld(I) = False
+                            InputActive(I) = False
                         End If
                         If Mid(InputWord, I, 1) = "0" And Mid(InputsInt1_NO_NC_Mask, I, 1) = "1" Then
-                            InputStatusOld(I) = True
+                            InputActive(I) = True
                         End If
                         ' Only inputs 1 to 8 map to grid rows (row I - 1). A change on an inactive
                         ' row stays flagged and is handled once that row is active.
@@ -193,19 +189,10 @@ Partial Public Class Config
                             If InputChanged1(I) = True And Int1InputsGrid.Item("Int1InputActive", I - 1).Value = True Then
                                 InputChanged1(I) = False
                                 If I < 9 Then
-                                    If InputStatusOld(I) Then
+                                    If InputActive(I) Then
                                         Int1InputsGrid.Item("Int1InputStatus", I - 1).Value = My.Resources.Indicator_Red
-                                        Alarm1 &= "1"
                                     Else
                                         Int1InputsGrid.Item("Int1InputStatus", I - 1).Value = My.Resources.Indicator_Green
-                                        Alarm1 &= "0"
-                                    End If
-                                End If
-                                If I = 9 Then
-                                    If InputStatusOld(I) Then
-                                        Alarm1 &= "1"
-                                    Else
-                                        Alarm1 &= "0"
                                     End If
                                 End If
                                 SendInputs()
@@ -213,7 +200,7 @@ Partial Public Class Config
                                 ' Several functions share a handler: the three BHV entries all
                                 ' call SetBHV, and "Omroep" and "Calamiteiten omroep" both call
                                 ' SetOmroep. Every handler gets the input number.
-                                If InputStatusOld(I) Then
+                                If InputActive(I) Then
                                     If Int1InputsGrid.Item("Int1InputFunction", I - 1).Value = "Muziek" Then
                                         SetMuziek(True, I)
                                     End If
@@ -351,14 +338,14 @@ Partial Public Class Config
                                     CallOn = False
                                     CallCancel = True
                                     MicCall = -1
-                                    Dim STeller As Integer = 0
+                                    Dim WaitCount As Integer = 0
                                     ' The 200 limit, about 10 seconds at 50 ms, applies only to
                                     ' the calamity worker. The loop waits for the call worker
                                     ' without a limit. IsBusy clears only after the completion is
                                     ' handled on this UI thread, so DoEvents is what lets the loop
                                     ' end.
-                                    While CallBackgroundWorker.IsBusy Or (CalamiteitenBackgroundWorker.IsBusy And STeller < 200)
-                                        STeller += 1
+                                    While CallBackgroundWorker.IsBusy Or (CalamiteitenBackgroundWorker.IsBusy And WaitCount < 200)
+                                        WaitCount += 1
                                         Application.DoEvents()
                                         Sleep(50)
                                         CallCancel = True
@@ -437,9 +424,9 @@ Mic2:
                                     CallOn = False
                                     CallCancel = True
                                     MicCall = -1
-                                    Dim STeller As Integer = 0
-                                    While CallBackgroundWorker.IsBusy Or (CalamiteitenBackgroundWorker.IsBusy And STeller < 200)
-                                        STeller += 1
+                                    Dim WaitCount As Integer = 0
+                                    While CallBackgroundWorker.IsBusy Or (CalamiteitenBackgroundWorker.IsBusy And WaitCount < 200)
+                                        WaitCount += 1
                                         Application.DoEvents()
                                         Sleep(50)
                                         CallCancel = True
@@ -475,7 +462,7 @@ OpnieuwEvent:
         Dim BCC1 As Byte = 0
         Dim RelaisStatus As String = Nothing
 
-        Dim RelaisStatus1 As String = Hex(RelaisBits1).ToString
+        Dim RelaisStatus1 As String = Hex(RelaisBits1)
         ' Pads each byte to two hex digits. RelaisBits1 and RelaisBits2 must be 0 to 255, or the
         ' frame gets longer.
         If RelaisBits1 < 16 Then
@@ -483,7 +470,7 @@ OpnieuwEvent:
         Else
             RelaisStatus = RelaisStatus1
         End If
-        Dim RelaisStatus2 As String = Hex(RelaisBits2).ToString
+        Dim RelaisStatus2 As String = Hex(RelaisBits2)
         If RelaisBits2 < 16 Then
             RelaisStatus = RelaisStatus & "0" & RelaisStatus2
         Else
@@ -499,7 +486,7 @@ OpnieuwEvent:
         If BCC1 < 16 Then
             ComBuffer += "0"
         End If
-        ComBuffer = ComBuffer & Hex(BCC1).ToString & "O"
+        ComBuffer = ComBuffer & Hex(BCC1) & "O"
         SendToInt2(ComBuffer)
     End Sub
 
@@ -518,7 +505,7 @@ OpnieuwEvent:
             If BCC1 < 16 Then
                 ComBuffer += "0"
             End If
-            ComBuffer = ComBuffer & Hex(BCC1).ToString & "O"
+            ComBuffer = ComBuffer & Hex(BCC1) & "O"
             SendToInt1(ComBuffer)
         Catch ex As Exception
         End Try
@@ -543,7 +530,7 @@ OpnieuwEvent:
             If BCC1 < 16 Then
                 ComBuffer += "0"
             End If
-            ComBuffer = ComBuffer & Hex(BCC1).ToString & "O"
+            ComBuffer = ComBuffer & Hex(BCC1) & "O"
             SendToInt2(ComBuffer)
         Catch ex As Exception
         End Try

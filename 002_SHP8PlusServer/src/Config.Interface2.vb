@@ -58,8 +58,7 @@ Partial Public Class Config
     ''' </summary>
     Private Sub SerialTimer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SerialTimer2.Tick
         Dim DataString2 As String
-        Dim InputFunction2(9) As Boolean
-        Dim StringChanged2 As String
+        Dim InputActive(9) As Boolean
 
         ' Set on every tick before any early exit, so it reflects the timer running even when no
         ' data arrives.
@@ -75,8 +74,6 @@ Partial Public Class Config
 
         DataString2 = ""
 
-        StringChanged2 = ""
-
         Try 'buffer opschonen
             ' At most six messages are kept, dropping the oldest, and one is handled per tick. A
             ' backlog is thinned rather than worked through.
@@ -90,11 +87,7 @@ Partial Public Class Config
 
                 If Mid(DataString2, 9, 1) = "E" Then
                     Try
-                        ' This local shadows the ComBuffer field, so decoding here leaves the
-                        ' frame built by SendGetDCF untouched.
-                        Dim ComBuffer As String = DataString2
-
-                        Variables.DCFTimeDate = DCFTimeConversion(ComBuffer)
+                        Variables.DCFTimeDate = DCFTimeConversion(DataString2)
 
                         ' And binds tighter than Or. A sync happens when the day differs from the
                         ' last sync and the minute equals SyncMinute, or when no sync has been
@@ -119,7 +112,6 @@ Partial Public Class Config
                     GoTo EindeTick
                 End If
                 If Mid(DataString2, 9, 1) = "D" Then
-                    Dim CardStatusTemp As String = DataString2
                     Dim Byte4 As String
                     Dim Byte3 As String
                     Dim Byte2 As String
@@ -127,10 +119,10 @@ Partial Public Class Config
                     Dim DecTemp As Integer
                     Dim StatusBin As String
                     Try
-                        Byte4 = Mid(CardStatusTemp, 12, 2)
-                        Byte3 = Mid(CardStatusTemp, 14, 2)
-                        Byte2 = Mid(CardStatusTemp, 16, 2)
-                        Byte1 = Mid(CardStatusTemp, 18, 2)
+                        Byte4 = Mid(DataString2, 12, 2)
+                        Byte3 = Mid(DataString2, 14, 2)
+                        Byte2 = Mid(DataString2, 16, 2)
+                        Byte1 = Mid(DataString2, 18, 2)
                         ' The four hex bytes at characters 12 to 19 are little-endian, so they are
                         ' joined in reverse. For example "04000000" gives Byte4 "04" and the
                         ' number 4.
@@ -170,17 +162,17 @@ Partial Public Class Config
                         ' A checked relay that the card reports as off counts as a configuration
                         ' error and keeps ConfigFoutTimer2 running. Once none remain, the timer
                         ' stops and Reset2Done is cleared.
-                        Dim ConfigFoutBuffer As Boolean = False
+                        Dim moduleAfwezig As Boolean = False
                         For Each ctrl As Object In SlavesInt2GroupBox.Controls
                             If Strings.Left(ctrl.Name, 11) = "CheckBoxInt" Then
                                 Dim chkbx As CheckBox = TryCast(ctrl, CheckBox)
                                 If chkbx.ForeColor = Color.Red And chkbx.Checked = True Then
-                                    ConfigFoutBuffer = True
+                                    moduleAfwezig = True
                                 End If
                             End If
                         Next
 
-                        If ConfigFoutBuffer = True Then
+                        If moduleAfwezig = True Then
                             ConfigFoutTimer2.Enabled = True
                         Else
                             ConfigFoutTimer2.Enabled = False
@@ -209,14 +201,13 @@ Partial Public Class Config
                 End If
 
                 If Mid(DataString2, 9, 1) = "1" Then
-                    Dim CardStatusTemp As String = DataString2
                     Dim Byte2 As String
                     Dim Byte1 As String
                     Dim DecTemp As Integer
                     Dim StatusBin As String
 
-                    Byte2 = Mid(CardStatusTemp, 12, 2)
-                    Byte1 = Mid(CardStatusTemp, 14, 2)
+                    Byte2 = Mid(DataString2, 12, 2)
+                    Byte1 = Mid(DataString2, 14, 2)
                     ' Two hex bytes at characters 12 to 15, little-endian. After padding and
                     ' reversing, position n holds bit n-1. For example "0104" gives 0x0401 = 1025,
                     ' which has bits 0 and 10, so positions 1 and 11 are "1".
@@ -250,16 +241,16 @@ Partial Public Class Config
                         ' XOR the mask bit. A mask character that is neither "0" nor "1" leaves
                         ' the input inactive.
                         If Mid(StatusBin, x, 1) = "1" And Mid(InputsInt2_NO_NC_Mask, x, 1) = "0" Then
-                            InputFunction2(x) = True
+                            InputActive(x) = True
                         End If
                         If Mid(StatusBin, x, 1) = "1" And Mid(InputsInt2_NO_NC_Mask, x, 1) = "1" Then
-                            InputFunction2(x) = False
+                            InputActive(x) = False
                         End If
                         If Mid(StatusBin, x, 1) = "0" And Mid(InputsInt2_NO_NC_Mask, x, 1) = "0" Then
-                            InputFunction2(x) = False
+                            InputActive(x) = False
                         End If
                         If Mid(StatusBin, x, 1) = "0" And Mid(InputsInt2_NO_NC_Mask, x, 1) = "1" Then
-                            InputFunction2(x) = True
+                            InputActive(x) = True
                         End If
 
                         If x < 9 Then
@@ -270,25 +261,16 @@ Partial Public Class Config
                                 InputChanged2(x) = False
 
                                 If x < 9 Then
-                                    If InputFunction2(x) = True Then
+                                    If InputActive(x) = True Then
                                         Me.Int2InputsGrid.Item("Int2InputStatus", x - 1).Value = My.Resources.Indicator_Red
-                                        StringChanged2 = StringChanged2 & "1"
                                     Else
                                         Me.Int2InputsGrid.Item("Int2InputStatus", x - 1).Value = My.Resources.Indicator_Green
-                                        StringChanged2 = StringChanged2 & "0"
-                                    End If
-                                End If
-                                If x = 9 Then
-                                    If InputFunction2(x - 1) = True Then
-                                        StringChanged2 = StringChanged2 & "1"
-                                    Else
-                                        StringChanged2 = StringChanged2 & "0"
                                     End If
                                 End If
                                 ' The input state is sent before the function for this input is
                                 ' raised.
                                 SendInputs2()
-                                If InputFunction2(x) = True Then
+                                If InputActive(x) = True Then
                                     If Me.Int2InputsGrid.Item("Int2InputFunction", x - 1).Value = "Muziek" Then
                                         ' Input numbers are offset by 8, so this card's inputs
                                         ' reach the handlers as 9 to 16.
@@ -420,12 +402,12 @@ Partial Public Class Config
                                     CallOn = False
                                     CallCancel = True
                                     MicCall = -1
-                                    Dim StopTimer As Integer = 0
+                                    Dim WaitCount As Integer = 0
                                     ' And binds tighter than Or, so the 200-pass limit (about 10 s
                                     ' at 50 ms) applies only while waiting on the calamity worker.
                                     ' While the call worker is busy the loop runs without a limit.
-                                    While CallBackgroundWorker.IsBusy = True Or CalamiteitenBackgroundWorker.IsBusy = True And StopTimer < 200
-                                        StopTimer = StopTimer + 1
+                                    While CallBackgroundWorker.IsBusy = True Or CalamiteitenBackgroundWorker.IsBusy = True And WaitCount < 200
+                                        WaitCount = WaitCount + 1
                                         ' IsBusy turns false only after the worker's completion
                                         ' has been processed on this thread, so the loop must pump
                                         ' messages or it never sees the workers stop.
@@ -498,11 +480,11 @@ CheckMic4:
                                     CallOn = False
                                     CallCancel = True
                                     MicCall = -1
-                                    Dim StopTimer As Integer = 0
+                                    Dim WaitCount As Integer = 0
                                     ' Same precedence as the microphone 3 release: only the wait
                                     ' on the calamity worker is bounded by 200 passes.
-                                    While CallBackgroundWorker.IsBusy = True Or CalamiteitenBackgroundWorker.IsBusy = True And StopTimer < 200
-                                        StopTimer = StopTimer + 1
+                                    While CallBackgroundWorker.IsBusy = True Or CalamiteitenBackgroundWorker.IsBusy = True And WaitCount < 200
+                                        WaitCount = WaitCount + 1
                                         Application.DoEvents()
                                         Thread.Sleep(50)
                                         CallCancel = True
@@ -538,19 +520,19 @@ EindeTick:
     Sub SendGetDCF()
         If DemoMode = True Then Exit Sub
         If SerialPort1.IsOpen = False And SerieleRadio.Checked = True Then Exit Sub
-        Dim SendData As Byte
-        SendData = 0
+        Dim ChkSum As Byte
+        ChkSum = 0
         Dim i As Integer
         ComBuffer = "I0400010E00"
         ' XOR checksum over the hex byte pairs after the leading "I". Here 04 ^ 00 ^ 01 ^ 0E ^ 00
         ' = 0B, which gives "I0400010E000BO".
         For i = 2 To ComBuffer.Length Step 2
-            SendData = SendData Xor (Val("&H" & Mid(ComBuffer, i, 2)))
+            ChkSum = ChkSum Xor (Val("&H" & Mid(ComBuffer, i, 2)))
         Next i
         ' Hex gives a single digit below 16, so a leading zero keeps the checksum two characters
         ' long.
-        If SendData < 16 Then ComBuffer = ComBuffer & "0"
-        ComBuffer = ComBuffer & Hex(SendData).ToString & "O"
+        If ChkSum < 16 Then ComBuffer = ComBuffer & "0"
+        ComBuffer = ComBuffer & Hex(ChkSum) & "O"
         SendToInt1(ComBuffer)
 
     End Sub
