@@ -22,7 +22,7 @@ Partial Public Class Config
             Next
 
             If ChkSum < 16 Then ComBuffer &= "0"
-            ComBuffer &= Hex(ChkSum).ToString & "O"
+            ComBuffer &= Hex(ChkSum) & "O"
 
             SendToInt1(ComBuffer)   'Geheugen en I/O uitlezen
 
@@ -32,11 +32,11 @@ Partial Public Class Config
 
     End Sub
 
-        ''' <summary>
-        ''' Sends the fixed input-read request to interface 2, framed as "I", the hex pairs, a
-        ''' two-digit XOR checksum and "O".
-        ''' </summary>
-        Public Sub SendGetInputs2()
+    ''' <summary>
+    ''' Sends the fixed input-read request to interface 2, framed as "I", the hex pairs, a
+    ''' two-digit XOR checksum and "O".
+    ''' </summary>
+    Public Sub SendGetInputs2()
         Dim i As Integer
         Dim ChkSum As Byte
 
@@ -65,7 +65,7 @@ Partial Public Class Config
             ' Hex gives no leading zero, so values below 16 are padded to keep the checksum two
             ' digits. Here the frame becomes "I040001010004O".
             If ChkSum < 16 Then ComBuffer &= "0"
-            ComBuffer &= Hex(ChkSum).ToString & "O"
+            ComBuffer &= Hex(ChkSum) & "O"
 
             SendToInt2(ComBuffer)   'Geheugen en I/O uitlezen
 
@@ -88,11 +88,11 @@ Partial Public Class Config
             Dim strDCFByte2 As String
             Dim strDCFByte3 As String
             Dim strDCFByte4 As String
-            Dim intDCFYear As Integer
+            Dim intDCFWord As Integer
             Dim strDCFString As String
             Dim intDCFDay As Integer
             Dim intDCFMonth As Integer
-            Dim intDCFDate As Integer
+            Dim intDCFYear As Integer
             Dim intDCFHour As Integer
             Dim intDCFMinute As Integer
 
@@ -103,11 +103,11 @@ Partial Public Class Config
             strDCFByte3 = Mid(Value, 16, 2)
             strDCFByte4 = Mid(Value, 18, 2)
 
-            ' The whole 32-bit word lands in intDCFYear. For bytes "18", "56", "DB", "06" the word
+            ' The whole 32-bit word lands in intDCFWord. For bytes "18", "56", "DB", "06" the word
             ' is &H06DB5618, which decodes to "21-06-24  13:45".
-            intDCFYear = Convert.ToInt32(strDCFByte4 & strDCFByte3 & strDCFByte2 & strDCFByte1, 16)
+            intDCFWord = Convert.ToInt32(strDCFByte4 & strDCFByte3 & strDCFByte2 & strDCFByte1, 16)
 
-            strDCFString = IntToBin(intDCFYear)
+            strDCFString = IntToBin(intDCFWord)
             ' Padding to 32 characters keeps each field at the same string position whatever the
             ' value. Character 1 is bit 31.
             strDCFString = strDCFString.PadLeft(32, "0"c)
@@ -116,11 +116,11 @@ Partial Public Class Config
             ' day (5), month (4) and year (8). Mid positions are 1-based.
             intDCFDay = Convert.ToInt16(Mid(strDCFString, 16, 5), 2)        ' Ophalen dag
             intDCFMonth = Convert.ToInt16(Mid(strDCFString, 21, 4), 2)      ' Ophalen maand
-            intDCFDate = Convert.ToInt16(Mid(strDCFString, 25, 8), 2)       ' Ophalen jaar
+            intDCFYear = Convert.ToInt16(Mid(strDCFString, 25, 8), 2)       ' Ophalen jaar
             intDCFHour = Convert.ToInt16(Mid(strDCFString, 5, 5), 2)        ' Ophalen uur
             intDCFMinute = Convert.ToInt16(Mid(strDCFString, 10, 6), 2)     ' Ophalen minuten
 
-            DateString = Format(intDCFDay, "00") & "-" & Format(intDCFMonth, "00") & "-" & Format(intDCFDate, "00") & "  " & Format(intDCFHour, "00") & ":" & Format(intDCFMinute, "00")
+            DateString = Format(intDCFDay, "00") & "-" & Format(intDCFMonth, "00") & "-" & Format(intDCFYear, "00") & "  " & Format(intDCFHour, "00") & ":" & Format(intDCFMinute, "00")
 
         Catch ex As Exception
 
