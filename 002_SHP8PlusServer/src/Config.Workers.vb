@@ -6,8 +6,8 @@ Imports System.ComponentModel
 Imports System.Data.SqlClient
 
 Imports System.IO.Ports
-Imports Naudio.Wave
-IMports Naudio.CoreAudioApi
+Imports NAudio.Wave
+Imports NAudio.CoreAudioApi
 
 Partial Public Class Config
     Inherits System.Windows.Forms.Form
@@ -17,7 +17,7 @@ Partial Public Class Config
     ''' order. Each file has its own Try, so a missing or failed file never stops the ones after it.
     ''' </summary>
     Public Sub SendAllData(ByVal Client As Integer)
-        Dim This As Byte() = Nothing
+        Dim FileBytes As Byte() = Nothing
         Dim msg As String = Nothing
 
         Try
@@ -27,9 +27,9 @@ Partial Public Class Config
                 ' Header is file name, server IP and data port, each ended by Chr(255). The file's
                 ' raw bytes follow, one character per byte.
                 msg = "Clients.Dat" & Chr(255) & MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
-                This = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Clients.Dat")
-                For I = 0 To This.Length - 1
-                    msg = msg & Chr(This(I))
+                FileBytes = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Clients.Dat")
+                For I = 0 To FileBytes.Length - 1
+                    msg = msg & Chr(FileBytes(I))
                 Next
                 SendTCPClient(ClientGrid.Item("CLIPAdres", Client).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", Client).Value), msg)
             End If
@@ -39,9 +39,9 @@ Partial Public Class Config
         Try
             If My.Computer.FileSystem.FileExists(Variables.DataDir & "Config.Dat") = True Then
                 msg = "Config.Dat" & Chr(255) & MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
-                This = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Config.Dat")
-                For I = 0 To This.Length - 1
-                    msg = msg & Chr(This(I))
+                FileBytes = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Config.Dat")
+                For I = 0 To FileBytes.Length - 1
+                    msg = msg & Chr(FileBytes(I))
                 Next
                 SendTCPClient(ClientGrid.Item("CLIPAdres", Client).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", Client).Value), msg)
             End If
@@ -50,9 +50,9 @@ Partial Public Class Config
         Try
             If My.Computer.FileSystem.FileExists(Variables.DataDir & "ABData2.Dat") = True Then
                 msg = "ABData2.Dat" & Chr(255) & MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
-                This = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "ABData2.Dat")
-                For I = 0 To This.Length - 1
-                    msg = msg & Chr(This(I))
+                FileBytes = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "ABData2.Dat")
+                For I = 0 To FileBytes.Length - 1
+                    msg = msg & Chr(FileBytes(I))
                 Next
                 SendTCPClient(ClientGrid.Item("CLIPAdres", Client).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", Client).Value), msg)
             End If
@@ -61,9 +61,9 @@ Partial Public Class Config
         Try
             If My.Computer.FileSystem.FileExists(Variables.DataDir & "AudioStreaming.Dat") = True Then
                 msg = "AudioStreaming.Dat" & Chr(255) & MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
-                This = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "AudioStreaming.Dat")
-                For I = 0 To This.Length - 1
-                    msg = msg & Chr(This(I))
+                FileBytes = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "AudioStreaming.Dat")
+                For I = 0 To FileBytes.Length - 1
+                    msg = msg & Chr(FileBytes(I))
                 Next
                 SendTCPClient(ClientGrid.Item("CLIPAdres", Client).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", Client).Value), msg)
             End If
@@ -72,9 +72,9 @@ Partial Public Class Config
         Try
             If My.Computer.FileSystem.FileExists(Variables.DataDir & "GrpData.Dat") = True Then
                 msg = "GrpData.Dat" & Chr(255) & MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
-                This = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "GrpData.Dat")
-                For I = 0 To This.Length - 1
-                    msg = msg & Chr(This(I))
+                FileBytes = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "GrpData.Dat")
+                For I = 0 To FileBytes.Length - 1
+                    msg = msg & Chr(FileBytes(I))
                 Next
                 SendTCPClient(ClientGrid.Item("CLIPAdres", Client).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", Client).Value), msg)
             End If
@@ -83,9 +83,9 @@ Partial Public Class Config
         Try
             If My.Computer.FileSystem.FileExists(Variables.DataDir & "Users.Dat") = True Then
                 msg = "Users.Dat" & Chr(255) & MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
-                This = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Users.Dat")
-                For I = 0 To This.Length - 1
-                    msg = msg & Chr(This(I))
+                FileBytes = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Users.Dat")
+                For I = 0 To FileBytes.Length - 1
+                    msg = msg & Chr(FileBytes(I))
                 Next
                 SendTCPClient(ClientGrid.Item("CLIPAdres", Client).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", Client).Value), msg)
             End If
@@ -94,9 +94,9 @@ Partial Public Class Config
         Try
             If My.Computer.FileSystem.FileExists(Variables.DataDir & "Lestijden.Dat") = True Then
                 msg = "Lestijden.Dat" & Chr(255) & MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
-                This = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Lestijden.Dat")
-                For I = 0 To This.Length - 1
-                    msg = msg & Chr(This(I))
+                FileBytes = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Lestijden.Dat")
+                For I = 0 To FileBytes.Length - 1
+                    msg = msg & Chr(FileBytes(I))
                 Next
                 SendTCPClient(ClientGrid.Item("CLIPAdres", Client).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", Client).Value), msg)
             End If
@@ -105,9 +105,9 @@ Partial Public Class Config
         Try
             If My.Computer.FileSystem.FileExists(Variables.DataDir & "Inputs.Dat") = True Then
                 msg = "Inputs.Dat" & Chr(255) & MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
-                This = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Inputs.Dat")
-                For I = 0 To This.Length - 1
-                    msg = msg & Chr(This(I))
+                FileBytes = My.Computer.FileSystem.ReadAllBytes(Variables.DataDir & "Inputs.Dat")
+                For I = 0 To FileBytes.Length - 1
+                    msg = msg & Chr(FileBytes(I))
                 Next
                 SendTCPClient(ClientGrid.Item("CLIPAdres", Client).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", Client).Value), msg)
             End If
@@ -141,23 +141,18 @@ Partial Public Class Config
         Dim NowTime As Date
         Dim WaitTime As Date
 
-        Dim Date1 As Integer
         Dim Remainder As String()
-        Dim Remainder2() As String
-        Dim Input As String
-        Dim Day As Integer
-        Dim Timer As Integer
-        Dim firstRun As Boolean
+        Dim Relays2 As String
+        Dim WaitCount As Integer
 
-        Dim BufferPC As String
-        Dim BufferIpam As String
-        Dim Input1 As String()
+        Dim Buffer1 As String
+        Dim Buffer2 As String
+        Dim Parts As String()
 
-        Dim Bezig As Integer
-        Dim SendAudioSnary As Single
-        Dim LeerKrachtCount As Integer
-        Dim LeerKrachtCount2 As Integer
-        Dim PositieAfspeelVenster As Integer
+        Dim Slot As Integer
+        Dim SoundVolume As Single
+        Dim SoundRow As Integer
+        Dim Field As Integer
 
         ' Each blocking state exits before any relay or audio command is sent, and clears the
         ' eight play list slots 1 to 8.
@@ -186,91 +181,81 @@ Partial Public Class Config
         ' volume.
         Vol = GetVol()
 
-        For Bezig = 1 To 8
+        For Slot = 1 To 8
             ' Reset for each slot so a finish signal from the previous sound does not cut the next
             ' wait short.
             Variables.LestijdCancel = False
-            If Variables.LTPlayList(Bezig) <> "" Then
+            If Variables.LTPlayList(Slot) <> "" Then
 
-                LTInput = LTInput
-
-                SendBusy(True, "Lestijd " & Bezig.ToString & " actief", LTInput.ToString)
+                SendBusy(True, "Lestijd " & Slot.ToString & " actief", LTInput.ToString)
                 Variables.LTOn = True
 
                 ' An entry holds two parts split by Chr(255) Chr(255). The first part is the sound
                 ' name, Chr(255), then relay data for interface 1. The second part is relay data
                 ' for interface 2.
-                Input1 = Split(Variables.LTPlayList(Bezig), Chr(255) & Chr(255))
+                Parts = Split(Variables.LTPlayList(Slot), Chr(255) & Chr(255))
 
-                Remainder = Split(Input1(0), Chr(255))
-                Input = Input1(1)
-                BufferPC = Nothing
-                BufferIpam = Nothing
+                Remainder = Split(Parts(0), Chr(255))
+                Relays2 = Parts(1)
+                Buffer1 = Nothing
+                Buffer2 = Nothing
 
-                SendLT(Bezig.ToString & Chr(9) & Remainder(0) & Chr(9) & Variables.ManualLT.ToString)
-
-                Date1 = Weekday(Now, vbSunday)
-                If Date1 = 1 Then
-                    Date1 = 7
-                Else
-                    Date1 = Date1 - 1
-                End If
-                firstRun = True
+                SendLT(Slot.ToString & Chr(9) & Remainder(0) & Chr(9) & Variables.ManualLT.ToString)
 
                 Dim Remainder_2 As String() = Nothing
                 ' Only the first sounds row whose name matches is played, because of the Exit For
                 ' below.
-                For LeerKrachtCount = 0 To SoundsGrid.RowCount - 1
+                For SoundRow = 0 To SoundsGrid.RowCount - 1
 
-                    If Remainder(0) = SoundsGrid("SoundsCombo", LeerKrachtCount).Value Then
-                        SendAudioSnary = SoundsGrid.Item("RS232Volume", LeerKrachtCount).Value
+                    If Remainder(0) = SoundsGrid("SoundsCombo", SoundRow).Value Then
+                        SoundVolume = SoundsGrid.Item("RS232Volume", SoundRow).Value
 
-                        BufferPC = Nothing
+                        Buffer1 = Nothing
                         If Variables.Int1Active = True Then
                             ' Joins all tab-separated fields except the last, then adds the audio
                             ' suffix for the chosen link. For example, "A" Tab "B" Tab becomes
                             ' "AB".
                             Remainder_2 = Split(Remainder(1), Chr(9))
-                            For LeerKrachtCount2 = 0 To Remainder_2.Length - 2
-                                BufferPC = BufferPC & Remainder_2(LeerKrachtCount2)
+                            For Field = 0 To Remainder_2.Length - 2
+                                Buffer1 = Buffer1 & Remainder_2(Field)
                             Next
                             If NetwerkRadio.Checked = True Then
-                                BufferPC = BufferPC + AudioIntIpam
+                                Buffer1 = Buffer1 + AudioIntIpam
                             Else
-                                BufferPC = BufferPC + AudioIntPC
+                                Buffer1 = Buffer1 + AudioIntPC
                             End If
                         End If
 
-                        BufferIpam = Nothing
+                        Buffer2 = Nothing
                         If Variables.Int2Active = True Then
-                            Remainder_2 = Split(Input, Chr(9))
-                            For LeerKrachtCount2 = 0 To Remainder_2.Length - 2
-                                BufferIpam = BufferIpam & Remainder_2(LeerKrachtCount2)
+                            Remainder_2 = Split(Relays2, Chr(9))
+                            For Field = 0 To Remainder_2.Length - 2
+                                Buffer2 = Buffer2 & Remainder_2(Field)
                             Next
                             If NetwerkRadio.Checked = True Then
-                                BufferIpam = BufferIpam + AudioIntIpam
+                                Buffer2 = Buffer2 + AudioIntIpam
                             Else
-                                BufferIpam = BufferIpam + AudioIntPC
+                                Buffer2 = Buffer2 + AudioIntPC
                             End If
                         End If
 
                         Try
                             If Variables.Int1Active = True Then
-                                SendToInt1(BufferPC)
+                                SendToInt1(Buffer1)
                             End If
 
                             If Variables.Int2Active = True Then
-                                SendToInt2(BufferIpam)
+                                SendToInt2(Buffer2)
                             End If
 
                             If Variables.Int1Active = True Then
                                 ' Command is "S", a 3-digit 1-based position of the sound in the
                                 ' list, volume times 100 in 3 digits, then "0". For example, the
                                 ' third sound at 0.75 gives "S0030750".
-                                SendToInt1("S" & Format(SoundsCombo.Items.IndexOf(SoundsGrid.Item("SoundsCombo", LeerKrachtCount).Value) + 1, "000") & Format(SoundsGrid.Item("RS232Volume", LeerKrachtCount).Value * 100, "000") & "0")
+                                SendToInt1("S" & Format(SoundsCombo.Items.IndexOf(SoundsGrid.Item("SoundsCombo", SoundRow).Value) + 1, "000") & Format(SoundsGrid.Item("RS232Volume", SoundRow).Value * 100, "000") & "0")
                             End If
                             If Variables.Int2Active = True Then
-                                SendToInt2("S" & Format(SoundsCombo.Items.IndexOf(SoundsGrid.Item("SoundsCombo", LeerKrachtCount).Value) + 1, "000") & Format(SoundsGrid.Item("RS232Volume", LeerKrachtCount).Value * 100, "000") & "0")
+                                SendToInt2("S" & Format(SoundsCombo.Items.IndexOf(SoundsGrid.Item("SoundsCombo", SoundRow).Value) + 1, "000") & Format(SoundsGrid.Item("RS232Volume", SoundRow).Value * 100, "000") & "0")
                             End If
 
                         Catch ex As Exception
@@ -296,9 +281,9 @@ Partial Public Class Config
                         Try
                             If NetwerkRadio.Checked = True Then
                                 ' In network mode the volume passed to the player is 0.
-                                SendAudioSnary = 0
+                                SoundVolume = 0
                             End If
-                            PlayMP3.PlayerMP3(Application.StartupPath & "\Geluiden\" + SoundsGrid.Item("SoundsCombo", LeerKrachtCount).Value + ".mp3", SoundCardsCombo.SelectedIndex, SendAudioSnary, False)
+                            PlayMP3.PlayerMP3(Application.StartupPath & "\Geluiden\" + SoundsGrid.Item("SoundsCombo", SoundRow).Value + ".mp3", SoundCardsCombo.SelectedIndex, SoundVolume, False)
                         Catch ex As Exception
 
                         End Try
@@ -306,11 +291,11 @@ Partial Public Class Config
                     End If
                 Next
 
-                Timer = 0
+                WaitCount = 0
                 ' Waits until PlayAudio_DonePlayEvent sets LestijdCancel, or at most 1800 × 50 ms
                 ' = 90 seconds.
-                While Variables.LestijdCancel = False And Timer < 1800
-                    Timer = Timer + 1
+                While Variables.LestijdCancel = False And WaitCount < 1800
+                    WaitCount = WaitCount + 1
                     Application.DoEvents()
                     Threading.Thread.Sleep(50)
                 End While
@@ -319,22 +304,22 @@ Partial Public Class Config
                 ' off.
                 PlayMP3.PlayerMP3Stop()
 
-                BufferPC = Nothing
+                Buffer1 = Nothing
                 ' Both interfaces get their lesson-period relays reset with the all-off suffix.
-                ' This happens even when no matching sound row was found.
+                ' FileBytes happens even when no matching sound row was found.
                 Remainder_2 = Split(ResetRelaysLTRS232_1(), Chr(9))
-                For LeerKrachtCount2 = 0 To Remainder_2.Length - 2
-                    BufferPC = BufferPC & Remainder_2(LeerKrachtCount2)
+                For Field = 0 To Remainder_2.Length - 2
+                    Buffer1 = Buffer1 & Remainder_2(Field)
                 Next
-                BufferPC = BufferPC + AudioIntAllOff
-                SendToInt1(BufferPC)
-                BufferPC = Nothing
+                Buffer1 = Buffer1 + AudioIntAllOff
+                SendToInt1(Buffer1)
+                Buffer2 = Nothing
                 Remainder_2 = Split(ResetRelaysLTRS232_2(), Chr(9))
-                For LeerKrachtCount2 = 0 To Remainder_2.Length - 2
-                    BufferPC = BufferPC & Remainder_2(LeerKrachtCount2)
+                For Field = 0 To Remainder_2.Length - 2
+                    Buffer2 = Buffer2 & Remainder_2(Field)
                 Next
-                BufferPC = BufferPC + AudioIntAllOff
-                SendToInt2(BufferPC)
+                Buffer2 = Buffer2 + AudioIntAllOff
+                SendToInt2(Buffer2)
 
                 ' Pause of 1 second between slots so the relays settle before the next period
                 ' starts.
@@ -345,7 +330,7 @@ Partial Public Class Config
                 End While
             End If
             ' The slot is emptied whether or not it held an entry, so it is not played twice.
-            Variables.LTPlayList(Bezig) = ""
+            Variables.LTPlayList(Slot) = ""
         Next
         ' Clears the busy state only after all eight slots are done.
         SendBusy(False, "", "")
