@@ -235,13 +235,11 @@ Partial Public Class Config
 
     Public Function SendBlockSelect(ByVal ip As String, ByVal port As Integer) As Boolean
         Dim Tempstring As String = "BlockSelect" & Chr(255) & Me.MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
-        Dim Tempband As DataGridViewBand
         ' Only visible rows are sent. Each row gives four flags (Block, GroupRadio, Select,
         ' SelectGroup), and each flag is followed by a tab. An empty cell counts as "0". For
         ' example, Block and Select ticked gives "1\t0\t1\t0\t".
         For i As Integer = 0 To LokalenGrid.RowCount - 1
-            Tempband = LokalenGrid.Rows(i)
-            If Tempband.Visible Then
+            If LokalenGrid.Rows(i).Visible Then
                 If LokalenGrid.Item("BlockCol", i).Value = Nothing Or LokalenGrid.Item("BlockCol", i).Value = False Then
                     Tempstring += "0"
                 Else
@@ -296,20 +294,20 @@ Partial Public Class Config
         ' input. ID is taken after this check and keeps the number or the empty string.
         If Val(Input) < 1 Or Val(Input) > 18 Then Input = ""    'Geen ingang ruis ingangen die niet bestaan doorsturen, geeft nogal vreemde messages
         SystemBusy = Busy
-        Dim ID As String = Input.ToString
+        Dim ID As String = Input
         If Busy And Input <> "" Then
-            Dim temp As Integer = Val(Input)
+            Dim InputNr As Integer = Val(Input)
             ' Inputs 1 to 8 use Int1 rows 0 to 7, and inputs 9 to 18 use Int2 rows 0 to 9. For
             ' example, input 11 with no description becomes "Input 3   Interface 2".
-            If temp < 9 Then
-                If Int1InputsGrid.Item("Int1Description", temp - 1).Value <> "" Then
-                    Input = Int1InputsGrid.Item("Int1Description", temp - 1).Value
+            If InputNr < 9 Then
+                If Int1InputsGrid.Item("Int1Description", InputNr - 1).Value <> "" Then
+                    Input = Int1InputsGrid.Item("Int1Description", InputNr - 1).Value
                 Else
-                    Input = "Input " & Input.ToString & "   Interface 1"
+                    Input = "Input " & Input & "   Interface 1"
                 End If
             Else
-                If Int2InputsGrid.Item("Int2Description", temp - 9).Value <> "" Then
-                    Input = Int2InputsGrid.Item("Int2Description", temp - 9).Value
+                If Int2InputsGrid.Item("Int2Description", InputNr - 9).Value <> "" Then
+                    Input = Int2InputsGrid.Item("Int2Description", InputNr - 9).Value
                 Else
                     Input = "Input " & (CDbl(Input) - 8).ToString & "   Interface 2"
                 End If
@@ -320,7 +318,7 @@ Partial Public Class Config
 
         ' The message is built before the LED switching and the wait, so it carries the values as
         ' they were at call time.
-        Dim Tempstring As String = "SystemBusy" & Chr(255) & Me.MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255) & Busy.ToString & Chr(255) & Int1Active.ToString & Chr(255) & Int2Active.ToString & Chr(255) & BusyMess.ToString & Chr(255) & Input.ToString & Chr(255) & ID.ToString
+        Dim Tempstring As String = "SystemBusy" & Chr(255) & Me.MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255) & Busy.ToString & Chr(255) & Int1Active.ToString & Chr(255) & Int2Active.ToString & Chr(255) & BusyMess & Chr(255) & Input & Chr(255) & ID
         ' Both interfaces are switched in the same way, using the protocol string or command that
         ' matches the selected connection type.
         If Busy Then
@@ -354,11 +352,9 @@ Partial Public Class Config
     End Function
 
     Public Function SendSetRadio(ByVal MusicActive As Boolean) As Boolean
-        Dim result As Boolean
         Dim Tempstring As String = "SetRadioRelays" & Chr(255) & Me.MyIPCombo.Text & Chr(255) & Me.DataServerPort.Text & Chr(255)
         Tempstring += MusicActive.ToString
-        result = SendTCPToAll(Tempstring)
-        Return result
+        Return SendTCPToAll(Tempstring)
     End Function
 
     Public Function SendLT(ByVal LTList As String)

@@ -28,7 +28,6 @@ Partial Public Class Config
             Dim StringItem As String = ""
             Dim CommandString() As String = Nothing
             Dim ClientTCPString() As String = Nothing
-            Dim ClientTCPData As Object = Nothing
 
             If NetwStringQueue.Count <> 0 Then
 
@@ -39,8 +38,6 @@ Partial Public Class Config
                 Label13.Refresh()
                 Application.DoEvents()
 
-                ClientTCPString = Nothing
-                CommandString = Nothing
                 CommandString = Split(StringItem, Chr(255) & Chr(255) & Chr(255))
                 ClientTCPString = Split(CommandString(1), Chr(255))
 
@@ -327,7 +324,7 @@ Partial Public Class Config
                     If ISend(1) <> "" Then SendToInt2(ISend(1))
                     If ClientTCPString(4) = "True" And AlarmOn = False Then
                         Dim ClientName As String = ClientGrid.Item("CLDescription", CInt(ClientTCPString(5)) - 1).Value
-                        If Trim(ClientName) = "" Then ClientName = ClientTCPString(5).ToString
+                        If Trim(ClientName) = "" Then ClientName = ClientTCPString(5)
                         SendBusy(True, "Ontruimings alarm actief" & vbCrLf & "Gestart op client " & ClientName, "")
                         AlarmOn = True
                         PCCallOn = True
@@ -394,8 +391,8 @@ Partial Public Class Config
                     If ISend(1) <> "" Then SendToInt2(ISend(1))
                     If ClientTCPString(3) = "True" Then
                         Dim ClientName As String = ClientGrid.Item("CLDescription", CInt(ClientTCPString(5)) - 1).Value
-                        If Trim(ClientName) = "" Then ClientName = ClientTCPString(5).ToString
-                        SendBusy(True, "BHV " & ClientTCPString(4).ToString & " alarm actief" & vbCrLf & "Gestart op client " & ClientName, "")
+                        If Trim(ClientName) = "" Then ClientName = ClientTCPString(5)
+                        SendBusy(True, "BHV " & ClientTCPString(4) & " alarm actief" & vbCrLf & "Gestart op client " & ClientName, "")
                         BHVAlarmOn = True
                         If SerieleRadio.Checked Then
                             SendToInt1(AudioIntPC)
@@ -486,8 +483,7 @@ Partial Public Class Config
                     Dim GroupString() As String = Split(ClientTCPString(3), vbTab)
                     Dim GroupCount As Integer = 0
                     For n As Integer = 0 To LokalenGrid.RowCount - 1
-                        Dim RowBand As DataGridViewBand = LokalenGrid.Rows(n)
-                        If RowBand.Visible Then
+                        If LokalenGrid.Rows(n).Visible Then
                             LokalenGrid.Item("BlockCol", n).Value = CBool(GroupString(GroupCount))
                             GroupCount = GroupCount + 1
                             LokalenGrid.Item("GroupRadioCol", n).Value = CBool(GroupString(GroupCount))
