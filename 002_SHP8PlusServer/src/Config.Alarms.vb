@@ -11,15 +11,15 @@ Partial Public Class Config
         ' alone lets it run again.
         If (AlarmOn And PCCallOn) Then Exit Sub
 
-        Dim FromPC As Integer = 0
+        Dim FromInterface As Integer = 0
 
         ' Inputs 1-8 belong to interface 1 and 9 and up to interface 2. Interface 2 inputs are
         ' renumbered from 1, so input 11 becomes 3. The busy report adds 8 back to show the
         ' original number.
         If (Input < 9) Then
-            FromPC = 1
+            FromInterface = 1
         Else
-            FromPC = 2
+            FromInterface = 2
             Input = Input - 8
         End If
 
@@ -62,7 +62,7 @@ Partial Public Class Config
             ' Both relay strings are joined with "TALNODEX" and split again, so index 0 always
             ' goes to interface 1 and index 1 to interface 2. Neither part may contain the
             ' separator itself, or the pieces would shift. An empty part sends nothing.
-            Dim SetOn As String = SetRelaysInputRS232_1(If(FromPC = 1, Input, Input + 8), True) + "TALNODEX" + SetRelaysInputRS232_2(If(FromPC = 1, Input, Input + 8), True)
+            Dim SetOn As String = SetRelaysInputRS232_1(If(FromInterface = 1, Input, Input + 8), True) + "TALNODEX" + SetRelaysInputRS232_2(If(FromInterface = 1, Input, Input + 8), True)
             Dim SetSplits() As String = Split(SetOn, "TALNODEX")
             If Not SetSplits(0) = "" Then
                 SendToInt1(SetSplits(0))
@@ -71,7 +71,7 @@ Partial Public Class Config
                 SendToInt2(SetSplits(1))
             End If
 
-            If FromPC = 1 Then
+            If FromInterface = 1 Then
                 SendBusy(True, "Ontruimings alarm actief", (Input).ToString)
                 AlarmOn = True
             Else
@@ -102,7 +102,7 @@ Partial Public Class Config
                 End While
             End If
 
-            If FromPC = 1 Then
+            If FromInterface = 1 Then
                 For i As Integer = 0 To OtherSoundsGrid.RowCount - 1
                     ' Grid rows are zero-based, so input 1 is row 0. Every sound row whose
                     ' description matches the input's function starts looped playback. This only
@@ -456,42 +456,42 @@ Partial Public Class Config
         If Input > 0 And Input < 9 Then Lestijd = Int1InputsGrid.Item("Int1InputFunction", Input - 1).Value
         LTInput = Input
         Dim LTMan As Integer = Val(Strings.Right(Lestijd, 1))
-        Dim Exit1 As Boolean = False
+        Dim GroupFound As Boolean = False
         If LTMan = 1 Then
             LTPlayList(1) = SoundsGrid.Item("SoundsCombo", 0).Value
-            Exit1 = True
+            GroupFound = True
         End If
         If LTMan = 2 Then
             LTPlayList(2) = SoundsGrid.Item("SoundsCombo", 1).Value
-            Exit1 = True
+            GroupFound = True
         End If
         If LTMan = 3 Then
             LTPlayList(3) = SoundsGrid.Item("SoundsCombo", 2).Value
-            Exit1 = True
+            GroupFound = True
         End If
         If LTMan = 4 Then
             LTPlayList(4) = SoundsGrid.Item("SoundsCombo", 3).Value
-            Exit1 = True
+            GroupFound = True
         End If
         If LTMan = 5 Then
             LTPlayList(5) = SoundsGrid.Item("SoundsCombo", 4).Value
-            Exit1 = True
+            GroupFound = True
         End If
         If LTMan = 6 Then
             LTPlayList(6) = SoundsGrid.Item("SoundsCombo", 5).Value
-            Exit1 = True
+            GroupFound = True
         End If
         If LTMan = 7 Then
             LTPlayList(7) = SoundsGrid.Item("SoundsCombo", 6).Value
-            Exit1 = True
+            GroupFound = True
         End If
         If LTMan = 8 Then
             LTPlayList(8) = SoundsGrid.Item("SoundsCombo", 7).Value
-            Exit1 = True
+            GroupFound = True
         End If
         LTPlayList(LTMan) += Chr(255) + SetRelaysLTRS232_1(LTMan) + Chr(255) + Chr(255) + SetRelaysLTRS232_2(LTMan)
         ManualLT = True
-        If LestijdenBackgroundWorker.IsBusy = False And Exit1 = True Then LestijdenBackgroundWorker.RunWorkerAsync()
+        If LestijdenBackgroundWorker.IsBusy = False And GroupFound = True Then LestijdenBackgroundWorker.RunWorkerAsync()
     End Sub
 #End Region
 

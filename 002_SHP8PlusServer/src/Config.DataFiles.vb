@@ -176,13 +176,13 @@ Partial Class Config
                 For a As Integer = 1 To 14
                     For Each c In SlavesInt1GroupBox.Controls
                         If Strings.Left(c.Name, 11) = "CheckBoxInt" Then
-                            Dim Radio = TryCast(c, CheckBox)
+                            Dim Check = TryCast(c, CheckBox)
                             If Strings.Right(c.name, 2) = Format(a, "00") Then
                                 Input(configFile, Temp)
                                 If InStr(UCase(Temp), "FALSE") Then
                                     Temp = "False"
                                 Else : Temp = "True" : End If
-                                Radio.Checked = CBool(Temp)
+                                Check.Checked = CBool(Temp)
                             End If
                         End If
                     Next
@@ -191,7 +191,7 @@ Partial Class Config
                 For a As Integer = 1 To 14
                     For Each c In SlavesInt2GroupBox.Controls
                         If Strings.Left(c.Name, 11) = "CheckBoxInt" Then
-                            Dim Radio = TryCast(c, CheckBox)
+                            Dim Check = TryCast(c, CheckBox)
                             If Strings.Right(c.name, 2) = Format(a, "00") Then
                                 Input(configFile, Temp)
                                 If InStr(UCase(Temp), "FALSE") Then
@@ -199,7 +199,7 @@ Partial Class Config
                                 Else
                                     Temp = "True"
                                 End If
-                                Radio.Checked = CBool(Temp)
+                                Check.Checked = CBool(Temp)
                             End If
                         End If
                     Next
@@ -279,14 +279,14 @@ Partial Class Config
 
                 Try
 
-                    ' There are 9 × 8 × 102 = 7344 fields in a fixed nesting order: HolydayNr,
-                    ' then Slave, then s. The file must be written in the same order.
-                    For HolydayNr As Integer = 0 To 8     'LestijdNr
-                        For Slave As Integer = 0 To 7     'Slavenr
-                            For s As Integer = 0 To 101     's=lestijd
+                    ' There are 9 × 8 × 102 = 7344 fields in a fixed nesting order: Groep,
+                    ' then Dag, then Rij. The file must be written in the same order.
+                    For Groep As Integer = 0 To 8     'LestijdNr
+                        For Dag As Integer = 0 To 7
+                            For Rij As Integer = 0 To 101
                                 Input(configFile, Temp)
                                 Temp = Replace(Temp, Chr(129), """")
-                                LTGrp(HolydayNr, Slave, s) = Trim(Temp)
+                                LTGrp(Groep, Dag, Rij) = Trim(Temp)
                             Next
                         Next
                     Next

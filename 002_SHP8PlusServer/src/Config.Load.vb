@@ -11,7 +11,7 @@ Partial Public Class Config
     ''' defaults, saved settings, network address, then servers, serial readers and the log entry.
     ''' </summary>
     Private Sub Config_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim script As String
+        Dim RegValue As String
         Dim fn As String
         'create dir for maybe custom sounds
         If My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "\Geluiden\Aangepaste Geluiden\") = False Then
@@ -20,14 +20,14 @@ Partial Public Class Config
         ' convert custom wav to mp3
         If My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "\Geluiden\Aangepaste Geluiden\") Then
             Dim files() As String = Directory.GetFiles(Application.StartupPath & "\Geluiden\Aangepaste Geluiden\")
-            Dim inpar As Integer = 0
+            Dim namestart As Integer = 0
             Dim fil As String
             For Each fil In files
                 If LCase(Microsoft.VisualBasic.Right(fil, 4)) = ".wav" Then
                     ConvertWavToMP3(fil)
                     'rename
-                    inpar = InStrRev(fil, Path.DirectorySeparatorChar)
-                    fn = Mid(fil, inpar + 1)
+                    namestart = InStrRev(fil, Path.DirectorySeparatorChar)
+                    fn = Mid(fil, namestart + 1)
                     ' RenameFile takes a bare name and keeps the folder, so "bell.wav" becomes
                     ' "bell.wavorg". Its last four characters are then "vorg", which stops the
                     ' file being converted again on the next start.
@@ -57,9 +57,9 @@ Partial Public Class Config
 
         GetAllSoundcards()
 
-        script = My.Computer.Registry.GetValue("HKEY_CLASSES_ROOT\SHP8Plus\Registration", "DATADIR", Nothing)
-        If script <> Nothing Then
-            DataDir = script & "\"
+        RegValue = My.Computer.Registry.GetValue("HKEY_CLASSES_ROOT\SHP8Plus\Registration", "DATADIR", Nothing)
+        If RegValue <> Nothing Then
+            DataDir = RegValue & "\"
             If My.Computer.FileSystem.DirectoryExists(DataDir) = False Then
                 DataDir = Application.StartupPath & "\"
                 ' A DATADIR pointing to a folder that no longer exists is replaced in the registry
@@ -70,11 +70,11 @@ Partial Public Class Config
             DataDir = Application.StartupPath & "\"
         End If
         LastBackupDir = DataDir
-        script = My.Computer.Registry.GetValue("HKEY_CLASSES_ROOT\SHP8Plus\Registration", "INTERFACE_TYPE", Nothing)
-        If script = "NETWERK" Then
+        RegValue = My.Computer.Registry.GetValue("HKEY_CLASSES_ROOT\SHP8Plus\Registration", "INTERFACE_TYPE", Nothing)
+        If RegValue = "NETWERK" Then
             NetwerkRadio.Checked = True
         End If
-        If script = "RS232" Then
+        If RegValue = "RS232" Then
             SerieleRadio.Checked = True
         End If
 
@@ -204,9 +204,9 @@ RowsFilled:
         End If
         ClientGrid.RowCount = 4
         LTTableGrid.RowCount = 8 'set amount of lestijdgroup descr to 8
-        Dim dicht As Integer
-        For dicht = 0 To 7
-            LTTableGrid("LTTableDiscryption", dicht).Value = "Lestijdgroep " & (dicht + 1).ToString
+        Dim ltrow As Integer
+        For ltrow = 0 To 7
+            LTTableGrid("LTTableDiscryption", ltrow).Value = "Lestijdgroep " & (ltrow + 1).ToString
         Next
 
         RS232Grid.RowCount = 2
@@ -216,17 +216,17 @@ RowsFilled:
         'fill the comport combobox with available ports
         'serial port enumeration:
         Try
-            Dim portcnt As Integer
+            Dim portnr As Integer
             ' The array is indexed by port number, so entry n is COMn and entries run from 1 to
             ' 255. Index 0 stays empty.
             Dim s() As String = New String(255) {}
             Dim objWMIService As New ManagementObjectSearcher("SELECT *From Win32_PnPEntity")
-            For portcnt = 255 To 1 Step -1
-                If My.Computer.Ports.SerialPortNames.Contains("COM" & Trim(Str(portcnt))) Then
-                    For Each foundFile As Object In objWMIService.Get()
-                        Dim mmt As String = foundFile("Caption")
-                        If InStr(mmt, "(COM" & Trim(Str(portcnt)) & ")", CompareMethod.Text) > 0 Then
-                            s(portcnt) = "COM" & portcnt.ToString & "    " & mmt
+            For portnr = 255 To 1 Step -1
+                If My.Computer.Ports.SerialPortNames.Contains("COM" & Trim(Str(portnr))) Then
+                    For Each entity As Object In objWMIService.Get()
+                        Dim caption As String = entity("Caption")
+                        If InStr(caption, "(COM" & Trim(Str(portnr)) & ")", CompareMethod.Text) > 0 Then
+                            s(portnr) = "COM" & portnr.ToString & "    " & caption
                         End If
                     Next
                 End If
@@ -235,21 +235,20 @@ RowsFilled:
             AllComPorts = Nothing
             IntComPortCombo.Items.Add("")
             RSPort.Items.Add("")
-            Dim ff As Integer
-            For ff = 1 To 255
-                If s(ff) <> Nothing Then
-                    IntComPortCombo.Items.Add(s(ff))
-                    RSPort.Items.Add(s(ff))
+            For portnr = 1 To 255
+                If s(portnr) <> Nothing Then
+                    IntComPortCombo.Items.Add(s(portnr))
+                    RSPort.Items.Add(s(portnr))
                     ' AllComPorts is a tab-separated list of the same entries, handed to SendComs
                     ' once startup is done.
-                    AllComPorts = AllComPorts & s(ff) & vbTab
+                    AllComPorts = AllComPorts & s(portnr) & vbTab
                 End If
             Next
         Catch ex As Exception
 
         End Try
-        For poort = 0 To LTTableGrid.RowCount - 1
-            LTTableGrid("LTTableNr", poort).Value = (poort + 1).ToString
+        For ltrow = 0 To LTTableGrid.RowCount - 1
+            LTTableGrid("LTTableNr", ltrow).Value = (ltrow + 1).ToString
         Next
 
         Try
@@ -279,16 +278,16 @@ RowsFilled:
         SoundsGrid.RowCount = 8
         ' Fourteen tone names in fixed order: Toon 1 to 10, Voortoon, Alarm 1 to 3. SoundsGrid has
         ' only 8 rows, hence the "< 8" guards on grid cells.
-        For notifa = 0 To 13
-            If notifa < 8 Then SoundsGrid("LTGrpNmb", notifa).Value = (notifa + 1).ToString
-            If notifa < 10 Then
-                SoundsCombo.Items.Add("Toon " & (notifa + 1).ToString)
-            ElseIf notifa = 10 Then
+        For tone = 0 To 13
+            If tone < 8 Then SoundsGrid("LTGrpNmb", tone).Value = (tone + 1).ToString
+            If tone < 10 Then
+                SoundsCombo.Items.Add("Toon " & (tone + 1).ToString)
+            ElseIf tone = 10 Then
                 SoundsCombo.Items.Add("Voortoon")
             Else
-                SoundsCombo.Items.Add("Alarm " & (notifa - 10).ToString)
+                SoundsCombo.Items.Add("Alarm " & (tone - 10).ToString)
             End If
-            If notifa < 8 Then SoundsGrid("RS232Volume", notifa).Value = 0.5
+            If tone < 8 Then SoundsGrid("RS232Volume", tone).Value = 0.5
         Next
         ' Descriptions follow the same order as the combo items, so index 1 ("Toon 2") matches
         ' "440Hz 3sec", the default set below.
