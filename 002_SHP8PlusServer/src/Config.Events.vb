@@ -139,18 +139,18 @@ Partial Public Class Config
     ' ----------------------------------------------------------------------------
 
     Private Sub LTTableGrid_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles LTTableGrid.CellMouseUp
-        Dim SaveBuffer As Boolean
+        Dim StartupFlagOld As Boolean
 
         ' StartupFlag is forced on while EndEdit commits, so the CellValueChanged handlers return
         ' early. The previous value is then restored rather than cleared.
-        SaveBuffer = StartupFlag
+        StartupFlagOld = StartupFlag
         StartupFlag = True
 
         If e.ColumnIndex = 1 Then LTTableGrid.EndEdit()
 
 
 
-        StartupFlag = SaveBuffer
+        StartupFlag = StartupFlagOld
     End Sub
     Private Sub LTTableGrid_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles LTTableGrid.CellValueChanged
         If StartupFlag Then Exit Sub
@@ -162,16 +162,16 @@ Partial Public Class Config
         If LTTableGrid.Columns(LTTableGrid.CurrentCell.ColumnIndex).Name = "LTTableDiscryption" Then
             Tb2 = CType(e.Control, TextBox)
 
-            CType(e.Control, TextBox).Font = LTTableDiscryption.DefaultCellStyle.Font
+            Tb2.Font = LTTableDiscryption.DefaultCellStyle.Font
             ' The editing TextBox is reused between cells, so the handler is removed before it is
             ' added. Without this it would be attached again on every edit and run several times
             ' per key.
-            RemoveHandler Tb2.KeyPress, AddressOf TextBox_KeyPress3
-            AddHandler Tb2.KeyPress, AddressOf TextBox_KeyPress3
+            RemoveHandler Tb2.KeyPress, AddressOf DescriptionTextBox_KeyPress
+            AddHandler Tb2.KeyPress, AddressOf DescriptionTextBox_KeyPress
         End If
     End Sub
     ' ----------------------------------------------------------------------------
-    Private Sub TextBox_KeyPress3(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub DescriptionTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         Dim stringSize As System.Drawing.Size
 
         If Not Char.IsControl(e.KeyChar) Then
@@ -273,11 +273,11 @@ Partial Public Class Config
         If sender.columns(e.ColumnIndex).name = "RS232Active" Then RS232Grid.EndEdit()
     End Sub
     Private Sub RS232Grid_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles RS232Grid.EditingControlShowing
-        Dim Tb As String
+        Dim ColumnName As String
         Dim ComboBox As ComboBox
 
-        Tb = RS232Grid.Columns(RS232Grid.CurrentCell.ColumnIndex).Name
-        If Tb = "RSPort" Then
+        ColumnName = RS232Grid.Columns(RS232Grid.CurrentCell.ColumnIndex).Name
+        If ColumnName = "RSPort" Then
             ComboBox = CType(e.Control, ComboBox)
             If Not ComboBox Is Nothing Then
                 RemoveHandler ComboBox.SelectionChangeCommitted, AddressOf Me.ComboBox_SelectionChangeCommitted
@@ -289,13 +289,8 @@ Partial Public Class Config
     ' ----------------------------------------------------------------------------
     Private Sub ComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
         Dim Cb As ComboBox
-        Dim i As Integer
-        Dim Buf As String
 
         Cb = CType(sender, ComboBox)
-        i = RS232Grid.CurrentCell.RowIndex
-
-        Buf = Cb.Text
 
         ' Writing the choice into the cell and ending the edit at once stores the port without the
         ' user leaving the cell.
@@ -342,8 +337,8 @@ Partial Public Class Config
     Private Sub LokalenGrid_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles LokalenGrid.EditingControlShowing, GrpDescrpGrid.EditingControlShowing
         Dim Tb2 As TextBox = CType(e.Control, TextBox)
 
-        RemoveHandler Tb2.KeyPress, AddressOf TextBox_KeyPress3
-        AddHandler Tb2.KeyPress, AddressOf TextBox_KeyPress3
+        RemoveHandler Tb2.KeyPress, AddressOf DescriptionTextBox_KeyPress
+        AddHandler Tb2.KeyPress, AddressOf DescriptionTextBox_KeyPress
     End Sub
     Private Sub SelecteerKolomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelecteerKolomToolStripMenuItem.Click, DeselecteerKolomToolStripMenuItem.Click
         Dim Kolom As Integer = LokalenGrid.CurrentCell.ColumnIndex
@@ -412,7 +407,6 @@ Partial Public Class Config
         Dim i As Integer
         Dim StartTime, EndTime As Date
         Dim Buf2 As String = Nothing
-        Buf2 = Nothing
         strResult = Split(ResetRelaysLTRS232_1(), vbTab)
         ' All tab-separated parts except the last are joined. For example, "A" & vbTab & "B" &
         ' vbTab becomes "AB".
@@ -504,18 +498,18 @@ Partial Public Class Config
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim i As Integer
-        Dim Buf1 As Byte
+        Dim ChkSum As Byte
         Try
-            Buf1 = 0
+            ChkSum = 0
             ComBuffer = "I0500030C0001"
             ' The checksum XORs the hex byte pairs after the leading "I": 05^00^03^0C^00^01 = 0B,
             ' giving "I0500030C00010BO". Hex does not pad, so values below 16 get a leading "0".
             For i = 2 To ComBuffer.Length Step 2
-                Buf1 = Buf1 Xor (Val("&H" + Mid(ComBuffer, i, 2)))
+                ChkSum = ChkSum Xor (Val("&H" + Mid(ComBuffer, i, 2)))
             Next
 
-            If Buf1 < 16 Then ComBuffer += "0"
-            ComBuffer = ComBuffer + Hex(Buf1).ToString + "O"
+            If ChkSum < 16 Then ComBuffer += "0"
+            ComBuffer = ComBuffer + Hex(ChkSum) + "O"
             SendToInt1(ComBuffer)
 
             TextBox2.Text = ComBuffer + vbCrLf + TextBox2.Text
@@ -534,16 +528,16 @@ Partial Public Class Config
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim i As Integer
-        Dim Buf1 As Byte
+        Dim ChkSum As Byte
         Try
-            Buf1 = 0
+            ChkSum = 0
             ComBuffer = "I0500030C0002"
             For i = 2 To ComBuffer.Length Step 2
-                Buf1 = Buf1 Xor (Val("&H" + Mid(ComBuffer, i, 2)))
+                ChkSum = ChkSum Xor (Val("&H" + Mid(ComBuffer, i, 2)))
             Next
 
-            If Buf1 < 16 Then ComBuffer += "0"
-            ComBuffer = ComBuffer + Hex(Buf1).ToString + "O"
+            If ChkSum < 16 Then ComBuffer += "0"
+            ComBuffer = ComBuffer + Hex(ChkSum) + "O"
             SendToInt1(ComBuffer)
 
             TextBox2.Text = ComBuffer + vbCrLf + TextBox2.Text
@@ -575,8 +569,8 @@ Partial Public Class Config
         ' Only ComboBox editors get the handler, again removed first so it is attached once.
         If TypeOf e.Control Is ComboBox Then
             Dim ComboBox As ComboBox = CType(e.Control, ComboBox)
-            RemoveHandler ComboBox.SelectedIndexChanged, AddressOf c_SelectedIndexChanged
-            AddHandler ComboBox.SelectedIndexChanged, AddressOf c_SelectedIndexChanged
+            RemoveHandler ComboBox.SelectedIndexChanged, AddressOf SoundsComboBox_SelectedIndexChanged
+            AddHandler ComboBox.SelectedIndexChanged, AddressOf SoundsComboBox_SelectedIndexChanged
         End If
     End Sub
 

@@ -3,7 +3,7 @@ Partial Public Class Config
     Inherits System.Windows.Forms.Form
 
     'Coboboxes in datagridview
-    Private Sub c_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SoundsComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Only the sound combo column updates the description cell of the current row.
         If SoundsGrid.Columns(SoundsGrid.CurrentCell.ColumnIndex).Name = "SoundsCombo" Then
             Dim comboBox1 As ComboBox = CType(sender, ComboBox)
@@ -31,7 +31,7 @@ Partial Public Class Config
     End Sub
 
 
-    Private Sub MicLedTimer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MicLedTimer.Tick
+    Private Sub MicLedTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MicLedTimer.Tick
         ' Each tick alternates the station's frame with "I0500030C000309O", so the lamp blinks at
         ' half the tick rate. Calls 1 and 2 go to interface 1, calls 3 and 4 to interface 2, and
         ' any other value sends nothing.
@@ -88,21 +88,15 @@ Partial Public Class Config
     Function CalcReceiveChecksum(ByVal Command As String) As Boolean
         Dim i As Integer
         Dim decchksum As Integer
-        Dim tmp5 As String
-        Dim tmp6 As String
-        Dim mstring As String
 
         decchksum = 0
-        mstring = Command
         ' Mid is 1-based, so position 2 skips the leading "I". The loop stops before the last
         ' three characters, which are the checksum and "O".
-        For i = 2 To (mstring.Length() - 3) Step 2
-            tmp5 = Mid(mstring, i, 2)
-            decchksum = decchksum Xor Val("&H" & Mid(mstring, i, 2))
+        For i = 2 To (Command.Length() - 3) Step 2
+            decchksum = decchksum Xor Val("&H" & Mid(Command, i, 2))
         Next
-        tmp6 = Hex(decchksum).PadLeft(2, "0")
         ' Hex gives uppercase digits, so a reply carrying a lowercase checksum does not match.
-        If Microsoft.VisualBasic.Right(mstring, 3) = Hex(decchksum).PadLeft(2, "0") & "O" Then
+        If Microsoft.VisualBasic.Right(Command, 3) = Hex(decchksum).PadLeft(2, "0") & "O" Then
             Return True
         Else
             Return False
@@ -110,9 +104,7 @@ Partial Public Class Config
     End Function
     Private Sub Serial1InBackground_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles Serial1InBackground.DoWork
         Dim incomingdata As String = ""
-        Dim CountI As Integer
-        Dim CountO As Integer
-        Dim tmp As String
+        Dim PartialFrame As String
         Dim lineArray() As String
         Dim Index1 As Integer
         If SerialPort1.IsOpen = False Then GoTo here
@@ -129,16 +121,12 @@ Partial Public Class Config
 
                     End While
                     incomingdata = incomingdata + SerialPort1.ReadExisting
-                    CountI = 0
-                    CountO = 0
-                    CountI = incomingdata.Split(CChar("I")).Length - 1
-                    CountO = incomingdata.Split(CChar("O")).Length - 1
                     If InStr(incomingdata, "I") <> 0 And InStr(incomingdata, "O") <> 0 Then
                         If Microsoft.VisualBasic.Right(incomingdata, 1) <> "O" Then
                             ' Keeps a partial frame that follows the last "O" so it can be joined
                             ' with the next read. If the buffer ends in "O", nothing is carried
                             ' over.
-                            tmp = Mid(incomingdata, InStrRev(incomingdata, "O") + 1)
+                            PartialFrame = Mid(incomingdata, InStrRev(incomingdata, "O") + 1)
                         End If
                         ' Bytes before the first frame start are dropped.
                         incomingdata = Mid(incomingdata, InStr(incomingdata, "I"))
@@ -156,7 +144,7 @@ Partial Public Class Config
                             Next
                             ' Only the partial frame is kept; without complete frames the
                             ' buffer waits for the next read as it is.
-                            incomingdata = tmp
+                            incomingdata = PartialFrame
                         Else
                             GoTo here
                         End If
@@ -165,7 +153,7 @@ Partial Public Class Config
                     End If
                 End If
                 Label33.Text = incomingdata
-                tmp = ""
+                PartialFrame = ""
             Catch ex As Exception
 
             End Try
@@ -181,7 +169,7 @@ here:
         Dim incomingdata As String = ""
         Dim CountI As Integer
         Dim CountO As Integer
-        Dim tmp As String
+        Dim PartialFrame As String
         Dim lineArray() As String
         Dim Index1 As Integer
         If SerialPort2.IsOpen = False Then GoTo here
@@ -197,10 +185,8 @@ here:
 
                     End While
                     incomingdata = incomingdata + SerialPort2.ReadExisting
-                    CountI = 0
-                    CountO = 0
-                    CountI = incomingdata.Split(CChar("I")).Length - 1
-                    CountO = incomingdata.Split(CChar("O")).Length - 1
+                    CountI = incomingdata.Split("I"c).Length - 1
+                    CountO = incomingdata.Split("O"c).Length - 1
 
                     ' Unequal counts of "I" and "O" mean a frame is split or damaged, so the
                     ' inputs are requested again.
@@ -209,7 +195,7 @@ here:
                     End If
                     If InStr(incomingdata, "I") <> 0 And InStr(incomingdata, "O") <> 0 Then
                         If Microsoft.VisualBasic.Right(incomingdata, 1) <> "O" Then
-                            tmp = Mid(incomingdata, InStrRev(incomingdata, "O") + 1)
+                            PartialFrame = Mid(incomingdata, InStrRev(incomingdata, "O") + 1)
                         End If
                         incomingdata = Mid(incomingdata, InStr(incomingdata, "I"))
                         If Microsoft.VisualBasic.Left(incomingdata, 1) = "I" Then
@@ -224,14 +210,14 @@ here:
                                 End If
 
                             Next
-                            incomingdata = tmp
+                            incomingdata = PartialFrame
                         Else
                             GoTo here
                         End If
                     Else
                     End If
                 End If
-                tmp = ""
+                PartialFrame = ""
             Catch ex As Exception
 
             End Try
@@ -297,8 +283,8 @@ here:
     Private Sub TestIfSendToAllBusy()
         ' Waits at most one second and returns early once SendToAllBusy is False. After the
         ' timeout it returns even if a send is still busy.
-        Dim Now2 As Date = Now.AddMilliseconds(1000)
-        While Now2 > Now
+        Dim Deadline As Date = Now.AddMilliseconds(1000)
+        While Deadline > Now
 
             Application.DoEvents()
             If SendToAllBusy = False Then Exit Sub

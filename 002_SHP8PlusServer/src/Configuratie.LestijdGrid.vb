@@ -40,7 +40,6 @@ Partial Public Class Config
     Public Function SetRelais(Adres As Integer, Databyte As Integer) As String
 
         Dim CheckSumString As String
-        Dim Tempstring As String
         Dim CheckSum As Integer = 0
         Dim DB As String
         Dim NAC As String = Nothing
@@ -66,7 +65,6 @@ Partial Public Class Config
         ' For SetRelais(1, 300) the pairs are 06 01 03 0A 00 2C 01, giving 23 and the frame
         ' "I0601030A002C0123O".
         For a As Integer = 2 To CheckSumString.Length - 1 Step 2
-            Tempstring = Mid(CheckSumString, a, 2)
             CheckSum = CheckSum Xor Val("&H" + Mid(CheckSumString, a, 2))
         Next
 
@@ -243,7 +241,7 @@ Partial Public Class Config
         SaveLTGridToArray()
     End Sub
 
-    Private Sub CheckBoxInt1_14_CheckedChanged(sender As Object, e As System.EventArgs) Handles CheckBoxInt2_14.CheckedChanged, CheckBoxInt2_02.CheckedChanged, CheckBoxInt2_13.CheckedChanged, CheckBoxInt2_01.CheckedChanged, CheckBoxInt2_12.CheckedChanged, CheckBoxInt2_03.CheckedChanged, CheckBoxInt2_11.CheckedChanged, CheckBoxInt2_04.CheckedChanged, CheckBoxInt2_10.CheckedChanged, CheckBoxInt2_05.CheckedChanged, CheckBoxInt2_09.CheckedChanged, CheckBoxInt2_06.CheckedChanged, CheckBoxInt2_08.CheckedChanged, CheckBoxInt2_07.CheckedChanged, CheckBoxInt1_14.CheckedChanged, CheckBoxInt1_13.CheckedChanged, CheckBoxInt1_12.CheckedChanged, CheckBoxInt1_11.CheckedChanged, CheckBoxInt1_10.CheckedChanged, CheckBoxInt1_09.CheckedChanged, CheckBoxInt1_08.CheckedChanged, CheckBoxInt1_07.CheckedChanged, CheckBoxInt1_06.CheckedChanged, CheckBoxInt1_05.CheckedChanged, CheckBoxInt1_04.CheckedChanged, CheckBoxInt1_03.CheckedChanged, CheckBoxInt1_02.CheckedChanged, CheckBoxInt1_01.CheckedChanged
+    Private Sub CheckBoxInt_CheckedChanged(sender As Object, e As System.EventArgs) Handles CheckBoxInt2_14.CheckedChanged, CheckBoxInt2_02.CheckedChanged, CheckBoxInt2_13.CheckedChanged, CheckBoxInt2_01.CheckedChanged, CheckBoxInt2_12.CheckedChanged, CheckBoxInt2_03.CheckedChanged, CheckBoxInt2_11.CheckedChanged, CheckBoxInt2_04.CheckedChanged, CheckBoxInt2_10.CheckedChanged, CheckBoxInt2_05.CheckedChanged, CheckBoxInt2_09.CheckedChanged, CheckBoxInt2_06.CheckedChanged, CheckBoxInt2_08.CheckedChanged, CheckBoxInt2_07.CheckedChanged, CheckBoxInt1_14.CheckedChanged, CheckBoxInt1_13.CheckedChanged, CheckBoxInt1_12.CheckedChanged, CheckBoxInt1_11.CheckedChanged, CheckBoxInt1_10.CheckedChanged, CheckBoxInt1_09.CheckedChanged, CheckBoxInt1_08.CheckedChanged, CheckBoxInt1_07.CheckedChanged, CheckBoxInt1_06.CheckedChanged, CheckBoxInt1_05.CheckedChanged, CheckBoxInt1_04.CheckedChanged, CheckBoxInt1_03.CheckedChanged, CheckBoxInt1_02.CheckedChanged, CheckBoxInt1_01.CheckedChanged
 
         ShowABRows()
         ' During startup the row view is refreshed, but no requests are sent to the slaves.
