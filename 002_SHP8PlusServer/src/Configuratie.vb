@@ -24,18 +24,17 @@ Partial Public Class Config
         If AlarmOn = True Or CalAlarmOn = True Or StilAlarmOn = True Or LTOn = True Or BHVAlarmOn = True Then
             Exit Sub
         End If
-        Dim SoundLists() As String
+        Dim RelayLists() As String
         ' Part 0 goes to interface 1 and part 1 to interface 2. Without "HAGO" in the buffer,
-        ' SoundLists(1) throws and the worker stops before anything reaches interface 2.
-        SoundLists = Split(CallBuffer, "HAGO")
+        ' RelayLists(1) throws and the worker stops before anything reaches interface 2.
+        RelayLists = Split(CallBuffer, "HAGO")
 
         Dim SplitLine As String()
-        Dim TotalTimeArray As Integer
-        Dim TimeArrayhas As Date
-        Dim tl As Date
+        Dim WaitCount As Integer
+        Dim StartTime As Date
+        Dim EndTime As Date
         Dim Rb As Integer
-        Dim LineNaam As String = Nothing
-        TotalTimeArray = 0
+        WaitCount = 0
 
         If MicCall <> -1 Then
             Call SendBusy(True, "Omroep actief (Mic " & MicCall.ToString & ")")
@@ -46,12 +45,8 @@ Partial Public Class Config
         End If
         CallCancel = False
 
-        SplitLine = Split(SoundLists(0), vbTab)
-        For Rb = 0 To SplitLine.Length - 3 Step +1
-            LineNaam = LineNaam & SplitLine(Rb)
-        Next
-        If SoundLists(0) <> "" Then Call SendToInt1(SoundLists(0))
-        If SoundLists(1) <> "" Then Call SendToInt2(SoundLists(1))
+        If RelayLists(0) <> "" Then Call SendToInt1(RelayLists(0))
+        If RelayLists(1) <> "" Then Call SendToInt2(RelayLists(1))
 
         If VoorToonActive.Checked = True Then
 
@@ -89,16 +84,16 @@ Partial Public Class Config
                         If NetwerkRadio.Checked = True Then
                             ' Playback starts 1.5 s after the routing commands in either mode. If
                             ' neither radio is checked, there is no wait.
-                            TimeArrayhas = Now
-                            tl = TimeArrayhas.AddMilliseconds(1500)
-                            While tl > Now
+                            StartTime = Now
+                            EndTime = StartTime.AddMilliseconds(1500)
+                            While EndTime > Now
                                 System.Windows.Forms.Application.DoEvents()
                             End While
                         End If
                         If SerieleRadio.Checked = True Then
-                            TimeArrayhas = Now
-                            tl = TimeArrayhas.AddMilliseconds(1500)
-                            While tl > Now
+                            StartTime = Now
+                            EndTime = StartTime.AddMilliseconds(1500)
+                            While EndTime > Now
                                 System.Windows.Forms.Application.DoEvents()
                             End While
                         End If
@@ -118,10 +113,10 @@ Partial Public Class Config
                 End If
             Next
             '****************************************
-            While CallCancel = False And TotalTimeArray < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy = True
+            While CallCancel = False And WaitCount < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy = True
                 ' At 50 ms per pass, 1800 passes bound the pre-tone wait to at least 90 s plus
                 ' DoEvents time. The wait also ends on cancel or when playback finishes.
-                TotalTimeArray = TotalTimeArray + 1
+                WaitCount = WaitCount + 1
                 System.Windows.Forms.Application.DoEvents()
                 Threading.Thread.Sleep(50)
             End While
@@ -142,10 +137,10 @@ Partial Public Class Config
 
             ' Clients 1 and 2 go to interface 1, and 3 and 4 to interface 2, using the same
             ' strings per pair.
-            If ClientCall = 1 Then Call SendToInt1("I0500030B000409O")
-            If ClientCall = 2 Then Call SendToInt1("I0500030B000805O")
-            If ClientCall = 3 Then Call SendToInt2("I0500030B000409O")
-            If ClientCall = 4 Then Call SendToInt2("I0500030B000805O")
+            If ClientCall = 1 Then Call SendToInt1(AudioIntMic1)
+            If ClientCall = 2 Then Call SendToInt1(AudioIntMic2)
+            If ClientCall = 3 Then Call SendToInt2(AudioIntMic1)
+            If ClientCall = 4 Then Call SendToInt2(AudioIntMic2)
         End If
 
         If MicCall <> -1 Then
@@ -160,13 +155,12 @@ Partial Public Class Config
         '*************************************************
         While CallCancel = False
             ' No timeout here: the session lasts until CallCancel is set elsewhere.
-            TotalTimeArray = TotalTimeArray + 1
+            WaitCount = WaitCount + 1
             System.Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(50)
         End While
 
         Dim ResetRly1 As String = Nothing
-        ResetRly1 = Nothing
         '**********************************************
         'Alle Reset Output Relays (SHP1 en SHP2) on LT
         '**********************************************
@@ -188,9 +182,9 @@ Partial Public Class Config
         Call SendToInt2(AudioIntAllOff)
 
         ' A 1 s pause follows all-off before the busy state is cleared.
-        TimeArrayhas = Now
-        tl = TimeArrayhas.AddMilliseconds(1000)
-        While tl > Now
+        StartTime = Now
+        EndTime = StartTime.AddMilliseconds(1000)
+        While EndTime > Now
             System.Windows.Forms.Application.DoEvents()
         End While
         ' State is reset last, so CallOn stays True until the relays and audio are switched off.
@@ -209,27 +203,20 @@ Partial Public Class Config
         If AlarmOn = True Or StilAlarmOn = True Then
             Exit Sub
         End If
-        Dim SoundLists() As String
-        SoundLists = Split(CalamiteitenBuffer, "HAGO")
+        Dim RelayLists() As String
+        RelayLists = Split(CalamiteitenBuffer, "HAGO")
 
-        Dim SplitLine As String()
-        Dim TotalTimeArray As Integer
-        Dim TimeArrayhas As Date
-        Dim tl As Date
-        Dim Rb As Integer
-        Dim LineNaam As String = Nothing
-        TotalTimeArray = 0
+        Dim WaitCount As Integer
+        Dim StartTime As Date
+        Dim EndTime As Date
+        WaitCount = 0
 
         Call SendBusy(True, "Calamiteiten omroep actief")
         CalAlarmOn = True
         CalamiteitenCancel = False
 
-        SplitLine = Split(SoundLists(0), vbTab)
-        For Rb = 0 To SplitLine.Length - 3 Step +1
-            LineNaam = LineNaam & SplitLine(Rb)
-        Next
-        If SoundLists(0) <> "" Then Call SendToInt1(SoundLists(0))
-        If SoundLists(1) <> "" Then Call SendToInt2(SoundLists(1))
+        If RelayLists(0) <> "" Then Call SendToInt1(RelayLists(0))
+        If RelayLists(1) <> "" Then Call SendToInt2(RelayLists(1))
 
         If CalVoorToonCheck.Checked = True Then
 
@@ -264,16 +251,16 @@ Partial Public Class Config
 
 
                         If NetwerkRadio.Checked = True Then
-                            TimeArrayhas = Now
-                            tl = TimeArrayhas.AddMilliseconds(1500)
-                            While tl > Now
+                            StartTime = Now
+                            EndTime = StartTime.AddMilliseconds(1500)
+                            While EndTime > Now
                                 System.Windows.Forms.Application.DoEvents()
                             End While
                         End If
                         If SerieleRadio.Checked = True Then
-                            TimeArrayhas = Now
-                            tl = TimeArrayhas.AddMilliseconds(1500)
-                            While tl > Now
+                            StartTime = Now
+                            EndTime = StartTime.AddMilliseconds(1500)
+                            While EndTime > Now
                                 System.Windows.Forms.Application.DoEvents()
                             End While
                         End If
@@ -294,8 +281,8 @@ Partial Public Class Config
                 End If
             Next
             '****************************************
-            While CalamiteitenCancel = False And TotalTimeArray < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy = True
-                TotalTimeArray = TotalTimeArray + 1
+            While CalamiteitenCancel = False And WaitCount < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy = True
+                WaitCount = WaitCount + 1
                 System.Windows.Forms.Application.DoEvents()
                 Threading.Thread.Sleep(50)
             End While
@@ -310,10 +297,10 @@ Partial Public Class Config
             Call SendToInt1(AudioIntAllOff)
             Call SendToInt2(AudioIntAllOff)
 
-            If ClientCall = 1 Then Call SendToInt1("I0500030B000409O")
-            If ClientCall = 2 Then Call SendToInt1("I0500030B000805O")
-            If ClientCall = 3 Then Call SendToInt2("I0500030B000409O")
-            If ClientCall = 4 Then Call SendToInt2("I0500030B000805O")
+            If ClientCall = 1 Then Call SendToInt1(AudioIntMic1)
+            If ClientCall = 2 Then Call SendToInt1(AudioIntMic2)
+            If ClientCall = 3 Then Call SendToInt2(AudioIntMic1)
+            If ClientCall = 4 Then Call SendToInt2(AudioIntMic2)
         End If
 
         If MicCall <> -1 Then
@@ -327,7 +314,7 @@ Partial Public Class Config
         'Wachten totdat er op stop wordt gedrukt!!!!!!!!
         '*************************************************
         While CalamiteitenCancel = False
-            TotalTimeArray = TotalTimeArray + 1
+            WaitCount = WaitCount + 1
             System.Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(50)
         End While
@@ -381,7 +368,7 @@ Partial Public Class Config
                             GoTo SkipLine
                         End If
                         For Rw As Integer = 0 To 99
-                            Dim NewSStart As Boolean = False
+                            Dim NewStart As Boolean = False
                             ' A day's list ends at the first empty entry, so gaps hide every later
                             ' time in that group.
                             If LTGrp(G, n - 1, Rw) = Nothing Then Exit For
@@ -392,35 +379,35 @@ Partial Public Class Config
                             If LTGrp(G, n - 1, Rw) = Format(Now, "HH:mm") Then
                                 If G = 1 And LTTableGrid.Item("LTTableActive", 0).Value = True Then
                                     LTPlayList(1) = SoundsGrid.Item("SoundsCombo", 0).Value
-                                    NewSStart = True
+                                    NewStart = True
                                 End If
                                 If G = 2 And LTTableGrid.Item("LTTableActive", 1).Value = True Then
                                     LTPlayList(2) = SoundsGrid.Item("SoundsCombo", 1).Value
-                                    NewSStart = True
+                                    NewStart = True
                                 End If
                                 If G = 3 And LTTableGrid.Item("LTTableActive", 2).Value = True Then
                                     LTPlayList(3) = SoundsGrid.Item("SoundsCombo", 2).Value
-                                    NewSStart = True
+                                    NewStart = True
                                 End If
                                 If G = 4 And LTTableGrid.Item("LTTableActive", 3).Value = True Then
                                     LTPlayList(4) = SoundsGrid.Item("SoundsCombo", 3).Value
-                                    NewSStart = True
+                                    NewStart = True
                                 End If
                                 If G = 5 And LTTableGrid.Item("LTTableActive", 4).Value = True Then
                                     LTPlayList(5) = SoundsGrid.Item("SoundsCombo", 4).Value
-                                    NewSStart = True
+                                    NewStart = True
                                 End If
                                 If G = 6 And LTTableGrid.Item("LTTableActive", 5).Value = True Then
                                     LTPlayList(6) = SoundsGrid.Item("SoundsCombo", 5).Value
-                                    NewSStart = True
+                                    NewStart = True
                                 End If
                                 If G = 7 And LTTableGrid.Item("LTTableActive", 6).Value = True Then
                                     LTPlayList(7) = SoundsGrid.Item("SoundsCombo", 6).Value
-                                    NewSStart = True
+                                    NewStart = True
                                 End If
                                 If G = 8 And LTTableGrid.Item("LTTableActive", 7).Value = True Then
                                     LTPlayList(8) = SoundsGrid.Item("SoundsCombo", 7).Value
-                                    NewSStart = True
+                                    NewStart = True
                                 End If
 
                                 ' The play entry is the sound name, Chr(255), the interface 1
@@ -431,7 +418,7 @@ Partial Public Class Config
 
                                 ' Only the first matching group starts the worker; later groups in
                                 ' the same minute only fill LTPlayList.
-                                If LestijdenBackgroundWorker.IsBusy = False And NewSStart = True Then LestijdenBackgroundWorker.RunWorkerAsync()
+                                If LestijdenBackgroundWorker.IsBusy = False And NewStart = True Then LestijdenBackgroundWorker.RunWorkerAsync()
                             End If
 
                         Next
