@@ -4,7 +4,7 @@ Imports System.Environment
 Imports System
 Imports System.Xml.XPath
 Imports System.Xml.Serialization
-Imports System.Management 'used or GetHDSerial and GetCPUId
+Imports System.Management 'used for GetHDSerial and GetCPUId
 Imports System.ServiceProcess
 Imports System.Security
 Imports System.Security.Permissions
@@ -59,10 +59,8 @@ Public Class MainAutoRun
     ''' already issued and every Reg.cob already written.
     ''' </summary>
     Dim AppNaam As String = "SHP8PLUS2718179"
-    Dim Root As String
     Public LicentieCode As String
     Public LicentieSleutel As String
-    Dim Result As Integer
     Public MaxLocaties As Object = 10
     Public MaxUsers As Object = 5
     Public MaxPC As Object = 1
@@ -475,7 +473,6 @@ Public Class MainAutoRun
         Dim i As Integer = 0
         Dim Last As Integer = 1
         Dim Boundaries(0) As Long
-        Boundaries(0) = 0
         Do
             For i = i To Source.Length - 1
                 If Separator(CurrentSeparatorElement) = Source(i) Then
@@ -514,7 +511,7 @@ Public Class MainAutoRun
         Dim LokaalData As Byte() = Nothing
         Dim UsersData As Byte() = Nothing
         Dim AudioStreamingData As Byte() = Nothing
-        Dim MergeBytes() As Byte
+        Dim Separator() As Byte
         Dim BackupData() As Byte = Nothing
         Dim NextNum As Integer
         'Get file contents 1 by 1 (in sequence that first menu entry in restore config is loaded)
@@ -546,26 +543,26 @@ Public Class MainAutoRun
             AudioStreamingData = My.Computer.FileSystem.ReadAllBytes(DirTb.Text + "\AudioStreaming.Dat")
         End If
         'separator between the file contents: 255.254.255.254
-        MergeBytes = New Byte(3) {255, 254, 255, 254}
+        Separator = New Byte(3) {255, 254, 255, 254}
         'merge file contents
         BackupData = ArrayMerge(BackupData, ABData2Data)
-        BackupData = ArrayMerge(BackupData, MergeBytes)
+        BackupData = ArrayMerge(BackupData, Separator)
         BackupData = ArrayMerge(BackupData, ClientsData)
-        BackupData = ArrayMerge(BackupData, MergeBytes)
+        BackupData = ArrayMerge(BackupData, Separator)
         BackupData = ArrayMerge(BackupData, ConfigData)
-        BackupData = ArrayMerge(BackupData, MergeBytes)
+        BackupData = ArrayMerge(BackupData, Separator)
         BackupData = ArrayMerge(BackupData, InputsData)
-        BackupData = ArrayMerge(BackupData, MergeBytes)
+        BackupData = ArrayMerge(BackupData, Separator)
         BackupData = ArrayMerge(BackupData, LestijdData)
-        BackupData = ArrayMerge(BackupData, MergeBytes)
+        BackupData = ArrayMerge(BackupData, Separator)
         BackupData = ArrayMerge(BackupData, GrpData)
-        BackupData = ArrayMerge(BackupData, MergeBytes)
+        BackupData = ArrayMerge(BackupData, Separator)
         BackupData = ArrayMerge(BackupData, LokaalData)
-        BackupData = ArrayMerge(BackupData, MergeBytes)
+        BackupData = ArrayMerge(BackupData, Separator)
         BackupData = ArrayMerge(BackupData, UsersData)
-        BackupData = ArrayMerge(BackupData, MergeBytes)
+        BackupData = ArrayMerge(BackupData, Separator)
         BackupData = ArrayMerge(BackupData, AudioStreamingData)
-        BackupData = ArrayMerge(BackupData, MergeBytes)
+        BackupData = ArrayMerge(BackupData, Separator)
 
         SaveFileDialog1.RestoreDirectory = True ' voorlopig RestoreDirectory is altijd true	
         ' LastBackupDir is joined to the file name directly, so it must end in a backslash, as the
@@ -653,65 +650,63 @@ Public Class MainAutoRun
         OpenFileDialog.FileName = ""
         If OpenFileDialog.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
             BackupData = My.Computer.FileSystem.ReadAllBytes(OpenFileDialog.FileName)
-            Dim j As Integer = 0
-            Dim i As Integer = 0
             'return separator index
             Boundaries = SplitArray(BackupData, Separator)
-            Dim Index(Boundaries.Length - 1) As Long
+            Dim SectionEnd(Boundaries.Length - 1) As Long
             For y As Integer = 0 To Boundaries.Length - 2
                 ' Last byte of section y is the next start minus the 4 separator bytes minus 1.
                 ' For example, a next start of 6 gives 1, the last byte of "AA".
-                Index(y) = Boundaries(y + 1) - (Separator.Length + 1)
+                SectionEnd(y) = Boundaries(y + 1) - (Separator.Length + 1)
             Next
             ' The final section runs to the separator that Backup writes after it.
-            Index(Index.Length - 1) = (BackupData.Length - 1) - Separator.Length
-            ' New Byte(n) holds n + 1 bytes. An empty section gives Index = start - 1, so New
+            SectionEnd(SectionEnd.Length - 1) = (BackupData.Length - 1) - Separator.Length
+            ' New Byte(n) holds n + 1 bytes. An empty section gives SectionEnd = start - 1, so New
             ' Byte(-1), a zero-length array that keeps the file from being written below.
-            ABData2Data = New Byte(Index(0) - Boundaries(0)) {}
-            ClientsData = New Byte(Index(1) - Boundaries(1)) {}
-            ConfigData = New Byte(Index(2) - Boundaries(2)) {}
-            InputsData = New Byte(Index(3) - Boundaries(3)) {}
-            LestijdData = New Byte(Index(4) - Boundaries(4)) {}
+            ABData2Data = New Byte(SectionEnd(0) - Boundaries(0)) {}
+            ClientsData = New Byte(SectionEnd(1) - Boundaries(1)) {}
+            ConfigData = New Byte(SectionEnd(2) - Boundaries(2)) {}
+            InputsData = New Byte(SectionEnd(3) - Boundaries(3)) {}
+            LestijdData = New Byte(SectionEnd(4) - Boundaries(4)) {}
 
-            GrpData = New Byte(Index(5) - Boundaries(5)) {}
-            LokaalData = New Byte(Index(6) - Boundaries(6)) {}
-            UsersData = New Byte(Index(7) - Boundaries(7)) {}
-            AudioStreamingData = New Byte(Index(8) - Boundaries(8)) {}
+            GrpData = New Byte(SectionEnd(5) - Boundaries(5)) {}
+            LokaalData = New Byte(SectionEnd(6) - Boundaries(6)) {}
+            UsersData = New Byte(SectionEnd(7) - Boundaries(7)) {}
+            AudioStreamingData = New Byte(SectionEnd(8) - Boundaries(8)) {}
 
-            If Index(0) > Boundaries(0) Then
-                Array.Copy(BackupData, Boundaries(0), ABData2Data, 0, (Index(0) - Boundaries(0)) + 1)
+            If SectionEnd(0) > Boundaries(0) Then
+                Array.Copy(BackupData, Boundaries(0), ABData2Data, 0, (SectionEnd(0) - Boundaries(0)) + 1)
             End If
-            If Index(1) > Boundaries(1) Then
-                Array.Copy(BackupData, Boundaries(1), ClientsData, 0, (Index(1) - Boundaries(1)) + 1)
+            If SectionEnd(1) > Boundaries(1) Then
+                Array.Copy(BackupData, Boundaries(1), ClientsData, 0, (SectionEnd(1) - Boundaries(1)) + 1)
             End If
-            If Index(2) > Boundaries(2) Then
-                Array.Copy(BackupData, Boundaries(2), ConfigData, 0, (Index(2) - Boundaries(2)) + 1)
+            If SectionEnd(2) > Boundaries(2) Then
+                Array.Copy(BackupData, Boundaries(2), ConfigData, 0, (SectionEnd(2) - Boundaries(2)) + 1)
             End If
-            If Index(3) > Boundaries(3) Then
-                Array.Copy(BackupData, Boundaries(3), InputsData, 0, (Index(3) - Boundaries(3)) + 1)
+            If SectionEnd(3) > Boundaries(3) Then
+                Array.Copy(BackupData, Boundaries(3), InputsData, 0, (SectionEnd(3) - Boundaries(3)) + 1)
             End If
-            If Index(4) > Boundaries(4) Then
-                Array.Copy(BackupData, Boundaries(4), LestijdData, 0, (Index(4) - Boundaries(4)) + 1)
+            If SectionEnd(4) > Boundaries(4) Then
+                Array.Copy(BackupData, Boundaries(4), LestijdData, 0, (SectionEnd(4) - Boundaries(4)) + 1)
             End If
-            If Index(5) > Boundaries(5) Then
-                Array.Copy(BackupData, Boundaries(5), GrpData, 0, (Index(5) - Boundaries(5)) + 1)
+            If SectionEnd(5) > Boundaries(5) Then
+                Array.Copy(BackupData, Boundaries(5), GrpData, 0, (SectionEnd(5) - Boundaries(5)) + 1)
             End If
-            If Index(6) > Boundaries(6) Then
-                Array.Copy(BackupData, Boundaries(6), LokaalData, 0, (Index(6) - Boundaries(6)) + 1)
+            If SectionEnd(6) > Boundaries(6) Then
+                Array.Copy(BackupData, Boundaries(6), LokaalData, 0, (SectionEnd(6) - Boundaries(6)) + 1)
             End If
-            If Index(7) > Boundaries(7) Then
-                Array.Copy(BackupData, Boundaries(7), UsersData, 0, (Index(7) - Boundaries(7)) + 1)
+            If SectionEnd(7) > Boundaries(7) Then
+                Array.Copy(BackupData, Boundaries(7), UsersData, 0, (SectionEnd(7) - Boundaries(7)) + 1)
             End If
-            If Index(8) > Boundaries(8) Then
-                Array.Copy(BackupData, Boundaries(8), AudioStreamingData, 0, (Index(8) - Boundaries(8)) + 1)
+            If SectionEnd(8) > Boundaries(8) Then
+                Array.Copy(BackupData, Boundaries(8), AudioStreamingData, 0, (SectionEnd(8) - Boundaries(8)) + 1)
             End If
             ' Sized Count + 1, so ExistFiles(0) always exists. It stays Nothing only when the
             ' folder has no .Dat files, which decides whether to ask before overwriting.
             ReDim ExistFiles(My.Computer.FileSystem.GetFiles(DirTb.Text, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.Dat").Count)
-            Dim index1 As Integer = 0
+            Dim fileCount As Integer = 0
             For Each foundFile As String In My.Computer.FileSystem.GetFiles(DirTb.Text, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.Dat")
-                ExistFiles(index1) = foundFile
-                index1 = index1 + 1
+                ExistFiles(fileCount) = foundFile
+                fileCount = fileCount + 1
             Next
             ' RestorePattern must be filled before RestoreConfig opens. A Tag of NoRestore after
             ' it closes means cancel.
@@ -1154,7 +1149,6 @@ aa:         'gebruiker moet geregistreerd worden
             Exit Sub
         End If
         Dim strService As String = ""
-        Dim proc As New Process
         OKPressed = True
         If SoftwareActivated = False Then
             ' Not activated: Yes closes without saving anything, and No leaves the form open.
@@ -1222,21 +1216,18 @@ aa:         'gebruiker moet geregistreerd worden
 
     Private Sub NewDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewDir.Click
         Dim OldDir As String = DirTb.Text
-        Dim DirItems As String()
-        Dim Index As Integer = 0
+        Dim DatFileCount As Integer = 0
         FolderBrowserDialog1.SelectedPath = DirTb.Text
         If FolderBrowserDialog1.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
             DirTb.Text = FolderBrowserDialog1.SelectedPath
             DirTb.SelectionLength = 0
         End If
         If OldDir = DirTb.Text Then Exit Sub
-        ReDim DirItems(My.Computer.FileSystem.GetFiles(DirTb.Text, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.Dat").Count)
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(DirTb.Text, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.Dat")
-            DirItems(Index) = foundFile
-            Index = Index + 1
+            DatFileCount = DatFileCount + 1
         Next
         ' A chosen folder that already holds .Dat files triggers a backup on OK.
-        If Index > 0 Then MakeBackup = True
+        If DatFileCount > 0 Then MakeBackup = True
 
     End Sub
 
@@ -1246,7 +1237,6 @@ aa:         'gebruiker moet geregistreerd worden
 
     Private Sub MainAutoRun_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ServerPath As String = (My.Application.Info.DirectoryPath)
-        Dim SysFolder As String = (System.Environment.SystemDirectory)
         If My.Computer.FileSystem.FileExists(Application.StartupPath & "\BackupDir.txt") Then
             LastBackupDir = My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\BackupDir.txt")
         End If
@@ -1307,22 +1297,21 @@ aa:         'gebruiker moet geregistreerd worden
         If ConnectionType = "RS232" Then RadioRS232.Checked = True
         'Register the audio module ActiveX control
         Dim RegValue As String = Nothing
-        Dim Windowdir As String = Environment.GetEnvironmentVariable("windir")
         My.Computer.FileSystem.CurrentDirectory = ServerPath
-        Dim mProcessInfo As Process = Nothing
-        Dim proc As ProcessStartInfo = New ProcessStartInfo()
+        Dim installProcess As Process = Nothing
+        Dim startInfo As ProcessStartInfo = New ProcessStartInfo()
         ' On Vista and later runas triggers an elevation prompt. Declining it throws, which is
         ' caught below.
         If Environment.OSVersion.Version.Major >= 6 Then ' Windows Vista or higher
-            proc.Verb = "runas" ' Run as administrator
+            startInfo.Verb = "runas" ' Run as administrator
         End If
-        proc.FileName = ServerPath & "\install_VCX.exe"
-        proc.Arguments = Chr(34) & ServerPath & "\VCProX.ocx" & Chr(34) & "  " & Chr(34) & "/i:Sample Licensee / Sample Company|YOUR-VCPROX-LICENSE-KEY" & Chr(34) & "  /q"
+        startInfo.FileName = ServerPath & "\install_VCX.exe"
+        startInfo.Arguments = Chr(34) & ServerPath & "\VCProX.ocx" & Chr(34) & "  " & Chr(34) & "/i:Sample Licensee / Sample Company|YOUR-VCPROX-LICENSE-KEY" & Chr(34) & "  /q"
 
-        proc.WindowStyle = ProcessWindowStyle.Normal
-        proc.UseShellExecute = True
+        startInfo.WindowStyle = ProcessWindowStyle.Normal
+        startInfo.UseShellExecute = True
         Try
-            mProcessInfo = Process.Start(proc)
+            installProcess = Process.Start(startInfo)
             ' Process.Start returns at launch, so this only means the installer was started, not
             ' that it finished.
             RegValue = "Audio module : Registratie gelukt"
@@ -1332,8 +1321,8 @@ aa:         'gebruiker moet geregistreerd worden
             RegValue = "Audio module : Registratie niet gelukt"
 
         Finally
-            If mProcessInfo IsNot Nothing Then
-                mProcessInfo.Dispose()
+            If installProcess IsNot Nothing Then
+                installProcess.Dispose()
             End If
         End Try
 
